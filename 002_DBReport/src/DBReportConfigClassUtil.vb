@@ -408,7 +408,7 @@ Public Class DBReportConfigClassUtil
                     tmpQueryDateTime_Month.IsHide = False
                     tmpQueryDateTime_Month.Value = Month(tmpDateTime)
                     tmpQueryDateTime_Day.IsHide = False
-                    tmpQueryDateTime_Day.Value = Day(tmpDateTime)
+                    tmpQueryDateTime_Day.Value = DateAndTime.Day(tmpDateTime)
                     If Items.Length > 1 Then
                         If Len(Items(1)) > 0 Then
                             If Left(Items(1), 1) = "-" Then
@@ -457,7 +457,7 @@ Public Class DBReportConfigClassUtil
                     tmpQueryDateTime_Month.IsHide = False
                     tmpQueryDateTime_Month.Value = Month(tmpDateTime)
                     tmpQueryDateTime_Day.IsHide = False
-                    tmpQueryDateTime_Day.Value = Day(tmpDateTime)
+                    tmpQueryDateTime_Day.Value = DateAndTime.Day(tmpDateTime)
                     tmpQueryDateTime_Hour.IsHide = False
                     tmpQueryDateTime_Hour.Value = Hour(tmpDateTime)
                     If Items.Length > 1 Then
@@ -494,7 +494,7 @@ Public Class DBReportConfigClassUtil
                     tmpQueryDateTime_Month.IsHide = False
                     tmpQueryDateTime_Month.Value = Month(tmpDateTime)
                     tmpQueryDateTime_Day.IsHide = False
-                    tmpQueryDateTime_Day.Value = Day(tmpDateTime)
+                    tmpQueryDateTime_Day.Value = DateAndTime.Day(tmpDateTime)
                     tmpQueryDateTime_Hour.IsHide = False
                     tmpQueryDateTime_Hour.Value = Hour(tmpDateTime)
                     tmpQueryDateTime_Miniute.IsHide = False
@@ -663,7 +663,7 @@ Public Class DBReportConfigClassUtil
                     tmpQueryDateTime_Month.IsHide = False
                     tmpQueryDateTime_Month.Value = Month(tmpDateTime)
                     tmpQueryDateTime_Day.IsHide = False
-                    tmpQueryDateTime_Day.Value = Day(tmpDateTime)
+                    tmpQueryDateTime_Day.Value = DateAndTime.Day(tmpDateTime)
                     If Items.Length > 1 Then
                         If Len(Items(1)) > 0 Then
                             tmpQueryDateTime_Hour.Value = Val(Items(1))
@@ -694,7 +694,7 @@ Public Class DBReportConfigClassUtil
                     tmpQueryDateTime_Month.IsHide = False
                     tmpQueryDateTime_Month.Value = Month(tmpDateTime)
                     tmpQueryDateTime_Day.IsHide = False
-                    tmpQueryDateTime_Day.Value = Day(tmpDateTime)
+                    tmpQueryDateTime_Day.Value = DateAndTime.Day(tmpDateTime)
                     tmpQueryDateTime_Hour.IsHide = False
                     tmpQueryDateTime_Hour.Value = Hour(tmpDateTime)
                     If Items.Length > 1 Then

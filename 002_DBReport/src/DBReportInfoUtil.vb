@@ -537,7 +537,7 @@ Public Class DBReportInfoUtil
                                     ByRef tmpaColumnDef() As TextReportUtil.ReportColumnDef, _
                                     ByRef tmpDBReportInfoReportAggregationDef As DBReportInfoUtil.DBReportInfoReportAggregationDef, _
                                     ByRef tmpTargetDataTable_l As Long) As Boolean
-            Dim tmpAggregateUtil As New AggregateUtil.AggregateUtil
+            Dim tmpAggregateUtil As New AggregateUtil.DataAggregateUtil
             Dim Idx As Integer
 
             ' Every early exit returns False with a zero row count and leaves tmpTargetDataTable
@@ -583,7 +583,7 @@ Public Class DBReportInfoUtil
                                     ByRef tmpaDataSeriesDef() As ChartReport.DataSeriesDef, _
                                     ByRef tmpDBReportInfoReportAggregationDef As DBReportInfoUtil.DBReportInfoReportAggregationDef, _
                                     ByRef tmpTargetDataTable_l As Long) As Boolean
-            Dim tmpAggregateUtil As New AggregateUtil.AggregateUtil
+            Dim tmpAggregateUtil As New AggregateUtil.DataAggregateUtil
             Dim Idx As Integer
 
             DoReportAggregate = False
@@ -1067,7 +1067,7 @@ Public Class DBReportInfoUtil
 
                         .Year.Value = Year(tmpDateTime)
                         .Month.Value = Month(tmpDateTime)
-                        .Day.Value = Day(tmpDateTime)
+                        .Day.Value = DateAndTime.Day(tmpDateTime)
                         .Hour.Value = Hour(tmpDateTime)
                         .Miniute.Value = Minute(tmpDateTime)
                         .Second.Value = Second(tmpDateTime)

@@ -72,7 +72,7 @@ Imports System.Data.SqlDbType
 
         If Len(sFilePath) = 0 Then
 
-            MLMsgBox(MsgBoxStyle.Critical, "msgExportToCSVFilePathError")
+            MLMsgBox(MsgBoxStyle.Critical, "msgExportToCSVFilePathError", Nothing)
             mFocusObj = txtCSVFilePath
             ' Exit Function here returns the default False.
             Exit Function
@@ -112,9 +112,9 @@ Imports System.Data.SqlDbType
         bOK = ExportCSV.ExportToCSV(mFilePath, mCurReport, chkReportTitle1.Checked, chkReportTitle2.Checked, chkDataFieldName.Checked)
 
         If bOK Then
-            MLMsgBox(MsgBoxStyle.Exclamation, "msgExportToCSVOK")
+            MLMsgBox(MsgBoxStyle.Exclamation, "msgExportToCSVOK", Nothing)
         Else
-            MLMsgBox(MsgBoxStyle.Critical, "msgExportToCSVFailed")
+            MLMsgBox(MsgBoxStyle.Critical, "msgExportToCSVFailed", Nothing)
         End If
 
         ' The form is hidden whether the export succeeded or failed, so the instance can be shown

@@ -93,9 +93,9 @@ Public Class frmExportXML
         bOK = ExportToXML(mCurReport.ReportDataTable, sTableName, mFilePath)
 
         If bOK Then
-            MLMsgBox(MsgBoxStyle.Exclamation, "msgExportToXMLOK")
+            MLMsgBox(MsgBoxStyle.Exclamation, "msgExportToXMLOK", Nothing)
         Else
-            MLMsgBox(MsgBoxStyle.Critical, "msgExportToXMLFailed")
+            MLMsgBox(MsgBoxStyle.Critical, "msgExportToXMLFailed", Nothing)
         End If
 
         Me.Hide()
@@ -113,7 +113,7 @@ Public Class frmExportXML
         ' A path of spaces alone counts as empty.
         If Len(sFilePath) = 0 Then
 
-            MLMsgBox(MsgBoxStyle.Critical, "msgExportToXMLFilePathError")
+            MLMsgBox(MsgBoxStyle.Critical, "msgExportToXMLFilePathError", Nothing)
             mFocusObj = txtXMLFilePath
             Exit Function
 
