@@ -493,10 +493,10 @@ EndOfRoutine:
                         tmpEmptyError = .DataQuery.aQueryVariable(tmpCount1).EmptyErrorMessage
                         ' Set Default By UIControlType JiraID:CP-5891
                         Select Case UCase(.DataQuery.aQueryVariable(tmpCount1).UIControl)
-                            Case "TEXT"
-                                tmpCtlName = "ToolStriptxtQueryText" & tmpCount2
                             Case "COMBOBOX", "SIMPLECOMBOBOX", "COMBOX"
                                 tmpCtlName = "ToolStripcmbQueryText" & tmpCount2
+                            Case Else
+                                tmpCtlName = "ToolStriptxtQueryText" & tmpCount2
                         End Select
 
                         .DataQuery.aQueryVariable(tmpCount1).SaveToolStripQueryTextButtons(ToolStripQueryText, tmpCtlName)

@@ -389,6 +389,10 @@ Partial Public Class frmRuntimeMain
             gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataSource.ConnectString =
                 gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataBaseInfo.mkConnectionString()
         End If
+
+        ' The next query opens a new connection from the connection string as it is now.
+        If IsNothing(gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn) = False Then gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn.Close()
+        gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn = New OleDbConnection
     End Sub
 
     Private Sub mnuHelpContents_Click(sender As Object, e As EventArgs) Handles mnuHelpContents.Click
