@@ -1,0 +1,21 @@
+Imports DBReport
+
+Public Class UtilityTests
+
+    <Fact>
+    Public Sub ReadSettingStringIsScopedToItsSectionAndFallsBackToTheDefault()
+        Dim tmpContent As String = "[Basic]" & vbCrLf & "IsEnabled=1" & vbCrLf & vbCrLf & "[Aggregation]" & vbCrLf & "IsEnabled=0" & vbCrLf
+        Dim tmpUtil As New SettingDNetUtil
+
+        Assert.Equal("0", tmpUtil.ReadSettingString(tmpContent, "Aggregation", "IsEnabled", "x"))
+        Assert.Equal("1", tmpUtil.ReadSettingString(tmpContent, "BASIC", "isenabled", "x"))
+        Assert.Equal("x", tmpUtil.ReadSettingString(tmpContent, "Regression", "IsEnabled", "x"))
+    End Sub
+
+    <Fact>
+    Public Sub TheLicenceDongleStandInRefuses()
+        Assert.False(PPPMANUtil.PPP_FindX())
+        Assert.False(PPPMANUtil.PPP_CheckX(4, 17, 4))
+    End Sub
+
+End Class
