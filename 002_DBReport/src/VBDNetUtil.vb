@@ -12,22 +12,29 @@ Public Class VBDNetUtil
     ''' </summary>
     Public Sub CheckForPreviousInstanceAndExit()
         Dim tmpCurrent As Process = Process.GetCurrentProcess()
-        Dim tmpImage As String = Reflection.Assembly.GetEntryAssembly().Location
         Dim tmpProcess As Process
 
-        For Each tmpProcess In Process.GetProcessesByName(tmpCurrent.ProcessName)
-            If tmpProcess.Id <> tmpCurrent.Id AndAlso IsSameProgram(tmpProcess, tmpImage) Then
+        For Each tmpProcess In Process.GetProcesses()
+            If tmpProcess.Id <> tmpCurrent.Id AndAlso IsSameProgram(tmpProcess, tmpCurrent) Then
                 End
             End If
         Next
     End Sub
 
-    ' Under Mono every program's process is named "mono", so the command line tells the programs apart.
-    Private Function IsSameProgram(ByVal tmpProcess As Process, ByVal tmpImage As String) As Boolean
-        Dim tmpCmdLine As String = "/proc/" & tmpProcess.Id & "/cmdline"
-        If Not IO.File.Exists(tmpCmdLine) Then Return True
+    ' Under Mono every program runs as "mono <program>.exe", so where /proc is there, the command lines are compared:
+    ' the same runtime, running the same program file.
+    Private Function IsSameProgram(ByVal tmpProcess As Process, ByVal tmpCurrent As Process) As Boolean
+        Dim tmpExeName As String = IO.Path.GetFileName(Reflection.Assembly.GetEntryAssembly().Location)
+        Dim tmpArgs(), tmpOwnArgs() As String
+
+        If Not IO.File.Exists("/proc/self/cmdline") Then
+            Return String.Equals(tmpProcess.ProcessName, tmpCurrent.ProcessName, StringComparison.OrdinalIgnoreCase)
+        End If
         Try
-            Return IO.File.ReadAllText(tmpCmdLine).Split(ChrW(0)).Any(Function(s) String.Equals(IO.Path.GetFileName(s), IO.Path.GetFileName(tmpImage), StringComparison.OrdinalIgnoreCase))
+            tmpArgs = IO.File.ReadAllText("/proc/" & tmpProcess.Id & "/cmdline").Split(ChrW(0))
+            tmpOwnArgs = IO.File.ReadAllText("/proc/self/cmdline").Split(ChrW(0))
+            Return IO.Path.GetFileName(tmpArgs(0)) = IO.Path.GetFileName(tmpOwnArgs(0)) AndAlso _
+                tmpArgs.Skip(1).Any(Function(s) String.Equals(IO.Path.GetFileName(s), tmpExeName, StringComparison.OrdinalIgnoreCase))
         Catch
             Return False
         End Try
