@@ -261,9 +261,10 @@ Partial Public Class frmRuntimeMain
             .ToolStripButton1.Text = MLText("strbtnNoDisplayQueryUI", False)
             .mIsDisplayQueryUI = True
         End With
-        ' This matches a combo item only if mkcbxGroupName builds items in the same
-        ' "GroupName-GroupDsc" form. If nothing matches, group index 0 stays selected.
-        tmpSelectedString = gCurDBReportGroup.GroupName + "-" + gCurDBReportGroup.GroupDsc
+        ' Built as mkcbxGroupName builds the items: "GroupName-GroupDsc", or GroupName alone when the
+        ' trimmed description is empty. If nothing matches, group index 0 stays selected.
+        tmpSelectedString = gCurDBReportGroup.GroupName
+        If Len(Trim(gCurDBReportGroup.GroupDsc)) > 0 Then tmpSelectedString = tmpSelectedString & "-" & Trim(gCurDBReportGroup.GroupDsc)
 
         ' The combos must be filled before the selection loops below, which search their Items.
         Call mkcbxGroupName()

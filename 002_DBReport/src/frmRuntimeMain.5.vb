@@ -27,7 +27,7 @@ Partial Public Class frmRuntimeMain
             '------------------------------------------------------------------------------
             '记录上一次查询的 DataGridColumn 宽度
 
-            If gCurGroupName = mLastGroupName Then
+            If gCurDBReportGroup.GroupName = mLastGroupName Then
 
                 With mfrmReportData
                     .LogDataGridColumnWidth2Registry()

@@ -242,8 +242,8 @@ Partial Public Class frmRuntimeMain
         ' For example, "A" with "Daily" shows as "A-Daily". If no group matches, gCurDBReportGroup
         ' keeps its previous value.
         For Each aDBReportGroup In gDBReportConfig.aGroup
-            If Len(aDBReportGroup.GroupDsc) > 0 Then
-                DisplayName = aDBReportGroup.GroupName & "-" & aDBReportGroup.GroupDsc
+            If Len(Trim(aDBReportGroup.GroupDsc)) > 0 Then
+                DisplayName = aDBReportGroup.GroupName & "-" & Trim(aDBReportGroup.GroupDsc)
             Else
                 DisplayName = aDBReportGroup.GroupName
             End If
