@@ -1,0 +1,82 @@
+Imports System.Globalization
+Imports System.Text.RegularExpressions
+Imports DBReport
+
+Public Class QueryTests
+
+    Private Shared Function NewReport(ByVal tmpDateFunctionName As String) As DBReportInfoUtil.DBReportInfoReport
+        Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
+        Dim r As New DBReportInfoUtil.DBReportInfoReport
+        r.DataSource.IsDateFunctionName = tmpDateFunctionName
+        r.DateTimeDef.KeyDateTimeFieldName = "T"
+        Return r
+    End Function
+
+    Private Shared Function QDate(ByVal d As Date) As QueryUtil.clsQueryDateTimeDef
+        Return New DBReportConfigClassUtil().Date2QueryDateTimeDef(d)
+    End Function
+
+    <Theory>
+    <InlineData("", "([T] >= #2024/03/05 02:00:00 PM#) AND ([T] < #2024/03/06 02:00:00 PM#)")>
+    <InlineData("'", "([T] >= '2024/03/05 02:00:00 PM') AND ([T] < '2024/03/06 02:00:00 PM')")>
+    <InlineData("TO_DATE", "([T] >= TO_DATE('2024/03/05 14:00:00', 'yyyy/mm/dd hh24:mi:ss')) AND ([T] < TO_DATE('2024/03/06 14:00:00', 'yyyy/mm/dd hh24:mi:ss'))")>
+    Public Sub DatePartOfTheFilterFollowsTheDatabaseType(ByVal tmpDateFunctionName As String, ByVal tmpExpected As String)
+        Dim r = NewReport(tmpDateFunctionName)
+        r.DataQuery.QueryDateTimeFromDetailMode = QDate(#3/5/2024 2:00:00 PM#)
+        r.DataQuery.QueryDateTimeToDetailMode = QDate(#3/6/2024 2:00:00 PM#)
+        r.mkQueryDateTimeRowFilterStr(1)
+        Assert.Equal(tmpExpected, r.DataQuery.QueryDateTimeRowFilterStr)
+    End Sub
+
+    <Fact>
+    Public Sub OnePeriodEndsOneUnitAfterItsStartAndLeavesTheStartAsItWas()
+        Dim r = NewReport("")
+        r.DataQuery.QueryDateTimeSelectStyle = "MONTH"
+        r.DataQuery.QueryDateTimeSelectDetailMode = QDate(#1/31/2024#)
+        r.mkQueryDateTimeRowFilterStr(2)
+        Assert.Equal(#2/29/2024#, r.DataQuery.QueryDateTimeEnd)
+        Assert.Equal("2024/01/31 00:00:00", r.DataQuery.QueryDateTimeSelectDetailMode.mkDateTimeStr())
+    End Sub
+
+    <Fact>
+    Public Sub FieldPartJoinsTheEnabledFiltersThatHaveAValue()
+        Dim r = NewReport("")
+        Dim a() As String = {"Line,C,A1,=,1", "Qty,N,5,>,1", "Shift,C,<NONE>,=,1", "Area,C,X,=,0", "T,D,2024/03/05 14:00:00,>=,1"}
+        ReDim r.DataQuery.aQueryFieldDataDef(a.Length - 1)
+        For i = 0 To a.Length - 1
+            Dim s = Split(a(i), ",")
+            r.DataQuery.aQueryFieldDataDef(i) = New QueryForFormUtil.QueryFieldDataDef With {.FieldName = s(0), .FieldType = s(1), .FieldData = s(2), .Op = s(3), .IsEnabled = (s(4) = "1"), .PrefixOp = "AND"}
+        Next
+        r.mkQueryFieldDataRowFilterStr()
+        Assert.Equal("([Line] = 'A1' ) AND ([Qty] > 5 ) AND ([T] >= #2024/03/05 02:00:00 PM# )", Regex.Replace(r.DataQuery.QueryFieldDataRowFilterStr, "\s+", " ").Trim())
+    End Sub
+
+    <Fact>
+    Public Sub TextPartPutsEachVariableInItsPlaceholderByType()
+        Dim r = NewReport("")
+        r.DataQuery.UserDefFilterStr = "[Line] = {1} AND [Qty] > {2} AND {3} > 0"
+        r.DataQuery.aQueryVariable = {New QueryForFormUtil.QueryVariable With {.Name = "1", .Type = "C", .Content = "A1"},
+                                      New QueryForFormUtil.QueryVariable With {.Name = "2", .Type = "N", .Content = "5x"},
+                                      New QueryForFormUtil.QueryVariable With {.Name = "3", .Type = "F", .Content = "Qty"}}
+        r.mkQueryTextRowFilterStr(True)
+        Assert.Equal("[Line] = 'A1' AND [Qty] > 5 AND [Qty] > 0", r.DataQuery.QueryTextRowFilterStr)
+        r.mkQueryTextRowFilterStr(False)
+        Assert.Equal("", r.DataQuery.QueryTextRowFilterStr)
+    End Sub
+
+    <Fact>
+    Public Sub TitleMacrosBecomeTheReportsValues()
+        Dim r = NewReport("")
+        Dim m As New MacroUtil
+        r.DateTimeDef.DateOrderType = 2
+        r.DataQuery.QueryTextRowFilterStr = "[Line] = 'A1'"
+        r.DataQuery.QueryDateTimeStart = #3/5/2024 2:00:00 PM#
+        r.GenDateTime = #3/7/2024 9:30:00 AM#
+        Assert.Equal("[Line] = 'A1'", m.SubstituteMacro(r, "QUERYTEXTDSC"))
+        Assert.Equal("2024/03/05 14:00:00", m.SubstituteMacro(r, "QUERYSTARTDATETIMEDSC"))
+        Assert.Equal("", m.SubstituteMacro(r, "QUERYENDDATETIMEDSC"))
+        Assert.Equal("2024/03/07", m.SubstituteMacro(r, "REPORTDATE"))
+        Assert.Equal("Daily report", m.SubstituteMacro(r, "Daily report"))
+    End Sub
+
+End Class
