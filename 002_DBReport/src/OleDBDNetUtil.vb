@@ -44,7 +44,7 @@ Public Class OleDBDNetUtil
                 tmpDataTable.Columns.Add("RecordsAffected", GetType(Integer))
                 tmpDataTable.Rows.Add(tmpReader.RecordsAffected)
             Else
-                tmpDataTable.Load(tmpReader)
+                Call New ReaderDataAdapter().FillFromReader(tmpDataTable, tmpReader)
             End If
             tmpReader.Close()
         Catch ex As Exception
@@ -100,4 +100,14 @@ Public Class OleDBDNetUtil
         End Try
         OleDbDNetUtilErrMsg = ""
     End Function
+
+    ' Fills a table from an open reader the way an adapter's Fill does (DataTable.Load would also add the
+    ' source's keys and NOT NULL rules to the table).
+    Private Class ReaderDataAdapter
+        Inherits Common.DataAdapter
+
+        Public Function FillFromReader(ByVal tmpDataTable As DataTable, ByVal tmpReader As IDataReader) As Integer
+            Return Fill(tmpDataTable, tmpReader)
+        End Function
+    End Class
 End Class
