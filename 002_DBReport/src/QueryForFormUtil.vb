@@ -327,22 +327,18 @@ InvalidInput:
     End Function
 
     ''' <summary>
-    ''' Runs a SELECT on a new connection to the report's data source. Nothing when the connection
-    ''' or the command fails.
+    ''' Runs a SELECT on the report's data source, through a connection of its own that the fill
+    ''' opens and closes. Nothing when the command fails.
     ''' </summary>
     Private Function ReadReportDataTable(ByVal tmpReport As DBReportInfoUtil.DBReportInfoReport, ByVal tmpSQLCommandStr As String) As DataTable
-        Dim tmpConn As OleDb.OleDbConnection
         Dim tmpDataTable As New DataTable
 
-        tmpConn = tmpReport.CreateDataConn()
-        If tmpConn Is Nothing Then Return Nothing
         Try
-            Dim tmpOleDbDataAdapter As New OleDb.OleDbDataAdapter(tmpSQLCommandStr, tmpConn)
+            Dim tmpOleDbDataAdapter As New OleDb.OleDbDataAdapter(tmpSQLCommandStr, New OleDb.OleDbConnection(tmpReport.DataSource.ConnectString))
             tmpOleDbDataAdapter.Fill(tmpDataTable)
         Catch ex As Exception
-            tmpDataTable = Nothing
+            Return Nothing
         End Try
-        tmpConn.Close()
         Return tmpDataTable
     End Function
 End Module

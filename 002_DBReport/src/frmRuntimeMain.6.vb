@@ -365,6 +365,7 @@ Partial Public Class frmRuntimeMain
     ''' than one toolbar is visible, the later block overwrites dbDataSource and ConnectString.
     ''' </summary>
     Sub RefreshDatabaseInfo()
+        Dim tmpConnectString As String = gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataSource.ConnectString
         If ToolStripAccess.Visible = True Then
             ' For an Access file, the same path serves as both the file path and the data source.
             gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataBaseInfo.dbFilePath = Trim(txtDBFilePath.Text)
@@ -390,9 +391,11 @@ Partial Public Class frmRuntimeMain
                 gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataBaseInfo.mkConnectionString()
         End If
 
-        ' The next query opens a new connection from the connection string as it is now.
-        If IsNothing(gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn) = False Then gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn.Close()
-        gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn = New OleDbConnection
+        ' A changed connection string, or a connection that could not be made, gives the next query
+        ' a new connection.
+        If IsNothing(gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn) Or gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataSource.ConnectString <> tmpConnectString Then
+            gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn = New OleDbConnection
+        End If
     End Sub
 
     Private Sub mnuHelpContents_Click(sender As Object, e As EventArgs) Handles mnuHelpContents.Click
