@@ -79,4 +79,41 @@ Public Class QueryTests
         Assert.Equal("Daily report", m.SubstituteMacro(r, "Daily report"))
     End Sub
 
+    <Fact>
+    Public Sub QueryBarsMakeTheRowFilterAndRefuseAToBeforeTheFromOrADayThatDoesNotExist()
+        Dim r = NewReport("")
+        Dim tmpMemoryStream As New MemoryStream
+        Dim tmpDateForm As New QueryForFormUtil.QueryDateTimeDefForForm
+        Call New Resources.ResourceWriter(tmpMemoryStream).Generate()
+        MLDNetUtil.mResourceSetMLMsgBox = New Resources.ResourceSet(New MemoryStream(tmpMemoryStream.ToArray()))
+        MLDNetUtil.DisableMsgBox = MLDNetUtil.clsDisableMsgBox.Yes
+        r.DataQuery.QueryDateTimeType = 1
+        r.DataQuery.QueryDateTimeFromDetailMode = QDate(#3/5/2024#)
+        r.DataQuery.QueryDateTimeToDetailMode = QDate(#3/6/2024#)
+        r.DataQuery.aQueryFieldDataDef = {New QueryForFormUtil.QueryFieldDataDef With {.FieldName = "Line", .FieldType = "C", .FieldData = "A1", .Op = "=", .PrefixOp = "AND", .IsEnabled = True}}
+        r.DataQuery.UserDefFilterStr = "[Qty] > {1}"
+        r.DataQuery.aQueryVariable = {New QueryForFormUtil.QueryVariable With {.Name = "1", .Type = "N", .Content = "5", .UIControl = ""}}
+        DBReportRuntimeGlobal.gDBReportInfo.aReport = {r}
+        DBReportRuntimeGlobal.gDBReportInfo.CurReportIndex = 0
+        Using f As New frmRuntimeMain
+            f.Show()
+            tmpDateForm.mkToolStripQueryDateTimeButtons(r.DataQuery.QueryDateTimeFromDetailMode, 2, False, f.ToolStripQueryDateTimeA, Nothing, 1, 7)
+            tmpDateForm.mkToolStripQueryDateTimeButtons(r.DataQuery.QueryDateTimeToDetailMode, 2, False, f.ToolStripQueryDateTimeA, Nothing, 14, 20)
+            f.ToolStripQueryDateTimeA.Visible = True
+            f.mkToolStripQueryFieldData()
+            f.mkToolStripQueryText()
+            f.ToolStripQueryDateTimeA.Items(20).Text = "12"
+            f.ToolStripQueryText.Items("ToolStriptxtQueryText1").Text = "7"
+            Assert.True(f.mkToolStripQueryRowFilterStr(True))
+            Assert.Equal("(([T] >= #2024/03/05 12:00:00 AM#) AND ([T] < #2024/03/06 12:00:00 PM#)) AND (([Line] = 'A1' )) AND ([Qty] > 7)", Regex.Replace(r.DataQuery.RowFilterStr, "\s+", " "))
+            For Each tmpItems In {"14:2023", "14:2024,3:02,5:30"}
+                For Each tmpItem In Split(tmpItems, ",")
+                    f.ToolStripQueryDateTimeA.Items(CInt(Split(tmpItem, ":")(0))).Text = Split(tmpItem, ":")(1)
+                Next
+                Assert.False(f.mkToolStripQueryRowFilterStr(True))
+                Assert.Equal("([T] >= #2024/03/05 12:00:00 AM#) AND ([T] < #2024/03/06 12:00:00 PM#)", r.DataQuery.QueryDateTimeRowFilterStr)
+            Next
+        End Using
+    End Sub
+
 End Class
