@@ -65,6 +65,24 @@ Public Class QueryTests
     End Sub
 
     <Fact>
+    Public Sub NewValueAndAutoListComeFromTheReportsTable()
+        Dim r = NewReport("")
+        Dim tmpPath As String = Path.Combine(Path.GetTempPath(), "QueryTestsReadings.mdb")
+        Dim d As New QueryForFormUtil.QueryFieldDataDef With {.FieldName = "Line", .InitValueOrMarco = "{NewValue}", .bAutoCollectFieldDataList = True}
+        File.WriteAllBytes(tmpPath, New Byte() {})
+        Dim tmpConn = OleDBDNetUtil.OpenMDBOleDbConnection(tmpPath, "", "")
+        For Each tmpSQL In {"CREATE TABLE [Readings] ([T] DATETIME, [Line] TEXT)", "INSERT INTO [Readings] VALUES (#2024/03/05 10:00:00#, 'B2')",
+                            "INSERT INTO [Readings] VALUES (#2024/03/06 10:00:00#, 'A1')", "INSERT INTO [Readings] VALUES (#2024/03/04 10:00:00#, 'B2')"}
+            OleDBDNetUtil.OpenMDBOleDbDataTable(tmpConn, "TEXT", tmpSQL, Nothing, Nothing)
+        Next
+        r.DataSource.ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & tmpPath
+        r.DataSource.SelectFromStr = "Readings"
+        Assert.Equal("A1", d.FindInitFieldData(r))
+        d.mkAutoFieldDataList(r)
+        Assert.Equal({"A1", "B2"}, d.aFieldDataList)
+    End Sub
+
+    <Fact>
     Public Sub TitleMacrosBecomeTheReportsValues()
         Dim r = NewReport("")
         Dim m As New MacroUtil
@@ -88,6 +106,7 @@ Public Class QueryTests
         MLDNetUtil.mResourceSetMLMsgBox = New Resources.ResourceSet(New MemoryStream(tmpMemoryStream.ToArray()))
         MLDNetUtil.DisableMsgBox = MLDNetUtil.clsDisableMsgBox.Yes
         r.DataQuery.QueryDateTimeType = 1
+        r.DateTimeDef.DateOrderType = 2
         r.DataQuery.QueryDateTimeFromDetailMode = QDate(#3/5/2024#)
         r.DataQuery.QueryDateTimeToDetailMode = QDate(#3/6/2024#)
         r.DataQuery.aQueryFieldDataDef = {New QueryForFormUtil.QueryFieldDataDef With {.FieldName = "Line", .FieldType = "C", .FieldData = "A1", .Op = "=", .PrefixOp = "AND", .IsEnabled = True}}
@@ -100,12 +119,15 @@ Public Class QueryTests
             tmpDateForm.mkToolStripQueryDateTimeButtons(r.DataQuery.QueryDateTimeFromDetailMode, 2, False, f.ToolStripQueryDateTimeA, Nothing, 1, 7)
             tmpDateForm.mkToolStripQueryDateTimeButtons(r.DataQuery.QueryDateTimeToDetailMode, 2, False, f.ToolStripQueryDateTimeA, Nothing, 14, 20)
             f.ToolStripQueryDateTimeA.Visible = True
+            f.ToolStripQueryDateTimeB.Visible = False
+            f.ToolStripQueryFieldData2.Visible = False
+            f.ToolStripQueryFieldData3.Visible = False
             f.mkToolStripQueryFieldData()
             f.mkToolStripQueryText()
             f.ToolStripQueryDateTimeA.Items(20).Text = "12"
             f.ToolStripQueryText.Items("ToolStriptxtQueryText1").Text = "7"
             Assert.True(f.mkToolStripQueryRowFilterStr(True))
-            Assert.Equal("(([T] >= #2024/03/05 12:00:00 AM#) AND ([T] < #2024/03/06 12:00:00 PM#)) AND (([Line] = 'A1' )) AND ([Qty] > 7)", Regex.Replace(r.DataQuery.RowFilterStr, "\s+", " "))
+            Assert.Equal("((([T] >= #2024/03/05 12:00:00 AM#) AND ([T] < #2024/03/06 12:00:00 PM#)) AND ( ([Line] = 'A1' ) )) AND ([Qty] > 7)", Regex.Replace(r.DataQuery.RowFilterStr, "\s+", " "))
             For Each tmpItems In {"14:2023", "14:2024,3:02,5:30"}
                 For Each tmpItem In Split(tmpItems, ",")
                     f.ToolStripQueryDateTimeA.Items(CInt(Split(tmpItem, ":")(0))).Text = Split(tmpItem, ":")(1)
