@@ -54,12 +54,13 @@ Public Class QueryTests
     <Fact>
     Public Sub TextPartPutsEachVariableInItsPlaceholderByType()
         Dim r = NewReport("")
-        r.DataQuery.UserDefFilterStr = "[Line] = {1} AND [Qty] > {2} AND {3} > 0"
+        r.DataQuery.UserDefFilterStr = "[Line] = {1} AND [Qty] > {2} AND {3} > 0 AND [T] > {4}"
         r.DataQuery.aQueryVariable = {New QueryForFormUtil.QueryVariable With {.Name = "1", .Type = "C", .Content = "A1"},
                                       New QueryForFormUtil.QueryVariable With {.Name = "2", .Type = "N", .Content = "5x"},
-                                      New QueryForFormUtil.QueryVariable With {.Name = "3", .Type = "F", .Content = "Qty"}}
+                                      New QueryForFormUtil.QueryVariable With {.Name = "3", .Type = "F", .Content = "Qty"},
+                                      New QueryForFormUtil.QueryVariable With {.Name = "4", .Type = "D", .Content = ""}}
         r.mkQueryTextRowFilterStr(True)
-        Assert.Equal("[Line] = 'A1' AND [Qty] > 5 AND [Qty] > 0", r.DataQuery.QueryTextRowFilterStr)
+        Assert.Equal("[Line] = 'A1' AND [Qty] > 5 AND [Qty] > 0 AND [T] > Null", r.DataQuery.QueryTextRowFilterStr)
         r.mkQueryTextRowFilterStr(False)
         Assert.Equal("", r.DataQuery.QueryTextRowFilterStr)
     End Sub

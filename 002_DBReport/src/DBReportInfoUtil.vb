@@ -1281,12 +1281,13 @@ Public Class DBReportInfoUtil
 
                                     End Select
 
-                                    ' Empty content of type N or C becomes the bare word Null. The
-                                    ' type is compared exactly as written here, so only upper-case
-                                    ' N and C do this.
+                                    ' Empty content of type N, C or a date type becomes the bare word
+                                    ' Null. N and C are compared exactly as written here, so only
+                                    ' upper-case N and C do this.
                                     Select Case True
                                         Case QueryVariableType = "N" And QueryVariableContent = Space(0), _
-                                                QueryVariableType = "C" And QueryVariableContent = Space(0)
+                                                QueryVariableType = "C" And QueryVariableContent = Space(0), _
+                                                UCase(QueryVariableType) Like "D*" And QueryVariableContent = Space(0)
                                             QueryVariableContent = "Null"
                                         Case UCase(QueryVariableType) = "D", _
                                                 UCase(QueryVariableType) = "DATETIME"
