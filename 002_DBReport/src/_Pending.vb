@@ -93,27 +93,6 @@ Public Class MacroUtil
     End Function
 End Class
 
-Public Class DBReportSettingUtil
-    Public Sub NewDBReportRuntimeForms(ByVal b As Boolean)
-        Throw New NotImplementedException()
-    End Sub
-    Public Sub ReadDBReportSetSetting()
-        Throw New NotImplementedException()
-    End Sub
-    Public Sub ReadDBReportOneGroupReportSetting(ByVal g As DBReportConfigClassUtil.DBReportGroup)
-        Throw New NotImplementedException()
-    End Sub
-    Public Sub GetProjWksInfo(ByRef p As String, ByRef w As String)
-        Throw New NotImplementedException()
-    End Sub
-    Public Function GetRealFilePath(ByVal p As String) As String
-        Throw New NotImplementedException()
-    End Function
-    Public Function IsReportSettingsError(ByVal r As DBReportInfoUtil.DBReportInfoReport, ByVal b As Boolean, ByRef m As String) As Boolean
-        Throw New NotImplementedException()
-    End Function
-End Class
-
 Public Class OleDBDNetUtil
     Public Shared OleDbDNetUtilErrMsg As String = ""
     Public Shared Function OpenMDBOleDbConnection(ByVal p As String, ByVal u As String, ByVal w As String) As OleDb.OleDbConnection
