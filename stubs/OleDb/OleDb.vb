@@ -112,6 +112,9 @@ Namespace Global.System.Data.OleDb
             If connection IsNot Nothing Then mCmd.Connection = connection.mConn
         End Sub
 
+        ''' <summary>Values for the command's ? marks, in their order.</summary>
+        Public ReadOnly Property Parameters As New OleDbParameterCollection(Me)
+
         Public Function ExecuteScalar() As Object
             Return mCmd.ExecuteScalar()
         End Function
@@ -135,6 +138,27 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
+    Public Class OleDbParameter
+        Friend mParameter As New Mono.Data.Sqlite.SqliteParameter
+
+        Public Sub New(ByVal name As String, ByVal value As Object)
+            mParameter.Value = value
+        End Sub
+    End Class
+
+    Public Class OleDbParameterCollection
+        Private mCommand As OleDbCommand
+
+        Friend Sub New(ByVal command As OleDbCommand)
+            mCommand = command
+        End Sub
+
+        Public Function Add(ByVal value As OleDbParameter) As OleDbParameter
+            mCommand.mCmd.Parameters.Add(value.mParameter)
+            Return value
+        End Function
+    End Class
+
     Public Class OleDbDataAdapter
         Friend mAdapter As New Mono.Data.Sqlite.SqliteDataAdapter
         Private mSelectCommand As OleDbCommand
@@ -144,6 +168,11 @@ Namespace Global.System.Data.OleDb
 
         Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
             mSelectCommand = New OleDbCommand(selectCommandText, selectConnection)
+            mAdapter.SelectCommand = mSelectCommand.mCmd
+        End Sub
+
+        Public Sub New(ByVal selectCommand As OleDbCommand)
+            mSelectCommand = selectCommand
             mAdapter.SelectCommand = mSelectCommand.mCmd
         End Sub
 
