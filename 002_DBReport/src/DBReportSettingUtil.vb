@@ -134,7 +134,7 @@ Public Class DBReportSettingUtil
     ''' report's database type. The lines before [Basic] (GroupName/Dsc, ReportName/Dsc) repeat
     ''' the table's own columns and are not read.
     ''' </summary>
-    Friend Sub ReadReportSetting(ByVal tmpReport As DBReportConfigClassUtil.DBReportConfigReportInfo, ByVal tmpReportSetting As String)
+    Private Sub ReadReportSetting(ByVal tmpReport As DBReportConfigClassUtil.DBReportConfigReportInfo, ByVal tmpReportSetting As String)
         Dim i As Integer
         Dim Items() As String
         Dim tmpValue As String
