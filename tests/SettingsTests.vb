@@ -22,14 +22,7 @@ Public Class SettingsTests
         Next
         File.WriteAllText(tmpPath & ".set", Replace("[DataBaseType]|DBType1=SQLSERVER|DBType2=ACCESS|[ACCESS]|Provider=Jet|DateFunctionName=#", "|", vbCrLf))
         DBReportGlobal.gDBReportSystemSetingsFilePath = tmpPath & ".set"
-        If MLDNetUtil.mResourceSetMLText Is Nothing Then
-            Dim tmpStream As New MemoryStream
-            Dim tmpWriter As New Resources.ResourceWriter(tmpStream)
-            tmpWriter.AddResource("strFontName", "Arial")
-            tmpWriter.Generate()
-            tmpStream.Position = 0
-            MLDNetUtil.mResourceSetMLText = New Resources.ResourceSet(tmpStream)
-        End If
+        MLDNetUtil.MLInit("DBReportRuntime", tmpPath & ".set", "DBReportMLText", "DBReportMLMsgBox")
 
         Dim tmpUtil As New DBReportSettingUtil
         tmpUtil.ReadDBReportSetSetting()
