@@ -1,25 +1,4 @@
 ' SCRATCH: placeholders so the build gets through while the real code is written. Each piece is removed when its real file lands.
-Public Class DBReportSettingUtil
-    Public Sub NewDBReportRuntimeForms(ByVal b As Boolean)
-        Throw New NotImplementedException()
-    End Sub
-    Public Sub ReadDBReportSetSetting()
-        Throw New NotImplementedException()
-    End Sub
-    Public Sub ReadDBReportOneGroupReportSetting(ByVal g As DBReportConfigClassUtil.DBReportGroup)
-        Throw New NotImplementedException()
-    End Sub
-    Public Sub GetProjWksInfo(ByRef p As String, ByRef w As String)
-        Throw New NotImplementedException()
-    End Sub
-    Public Function GetRealFilePath(ByVal p As String) As String
-        Throw New NotImplementedException()
-    End Function
-    Public Function IsReportSettingsError(ByVal r As DBReportInfoUtil.DBReportInfoReport, ByVal b As Boolean, ByRef m As String) As Boolean
-        Throw New NotImplementedException()
-    End Function
-End Class
-
 Partial Public Class DrawUtil
     Public Sub DrawDataSymbol(ByVal g As Graphics, ByVal p As PointF, ByVal s As DataSymbol, ByVal r As Rectangle)
         Throw New NotImplementedException()
