@@ -1177,7 +1177,7 @@ Public Class DBReportConfigClassUtil
                                 '************Set Default value from Config File .aQueryVariable(0)
                                 .aQueryVariable(0).IsDisabled = Not gCurDBReportGroup.aDBReport(i).QueryTextFilterRuntimeDefaultChecked
                                 With .aQueryVariable(iQuery)
-                                    .InitValue = tmpQueryTextVariableDef.QueryFieldDataDef.InitValueOrMarco
+                                    .InitValue = tmpQueryTextVariableDef.QueryFieldDataDef.FieldData
                                     .Content = .FindInitFieldData(gDBReportInfo.aReport(i))
 
                                     .Length = tmpQueryTextVariableDef.UIControl_Length

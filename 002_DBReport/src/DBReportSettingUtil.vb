@@ -214,7 +214,7 @@ Public Class DBReportSettingUtil
             .QueryTextFilterStr = ReadValue("Query", "QueryTextFilterStr")
             .QueryTextFilterStrDsc = ReadValue("Query", "QueryTextFilterStrDsc")
             ' Variable<n>=Prompt,FieldType,UIControl_Length,UIControl,InitValue,Style,MustInput,
-            ' EmptyErrorMessage. The viewer takes a variable's initial value from FieldData.
+            ' EmptyErrorMessage. The initial value goes to InitValueOrMarco, which the editor writes back, and to FieldData, which the viewer reads.
             .aQueryTextVariableDef = Nothing
             i = 1
             Do
