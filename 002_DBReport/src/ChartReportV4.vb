@@ -2082,7 +2082,7 @@ Public Class ChartReport
       Else
 
         If gVersionMode = 0 Then
-
+          Me.DrawEvaluationMark(tmpGraphics)
         End If
 
         Me.DrawTop(tmpGraphics)
@@ -2441,15 +2441,14 @@ Public Class ChartReport
         tmpDrawLine = False
         ' A segment needs bLine and an earlier drawn point. When a key time field exists and
         ' DateTimeIntervalForContinuousData.Value is above 0, a time gap longer than Value breaks
-        ' the line. That gap is measured with DateDiff in seconds, so Value is taken as seconds
-        ' here whatever its Unit.
+        ' the line.
         If Me.XYDataSeriesDef.bLine And tmpIsDateTimeCheckPrev Then
           ' continue check next condition
           If tmpKeyDateTimeFieldName.Length > 0 And _
              Me.DateTimeIntervalForContinuousData.Value > 0 And _
              tmpHasKeyDateTime Then
             ' need date condition check
-            If DateDiff("s", tmpDate, tmpDateTime) > Me.DateTimeIntervalForContinuousData.Value Then
+            If tmpDateTime > Me.DateTimeIntervalForContinuousData.AddToDateTime(tmpDate) Then
               tmpDrawLine = False
             Else
               tmpDrawLine = True

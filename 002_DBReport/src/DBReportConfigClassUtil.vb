@@ -1509,9 +1509,10 @@ Public Class DBReportConfigClassUtil
                 Else
                     .Legend = tmpDBReportConfigGcf.Legend
                     .AxisDateTime = tmpDBReportConfigGcf.AxisDateTime
-                    ' A configured 1 becomes "Old"; any other value becomes "New".
+                    ' A configured 1 becomes "Old"; any other value becomes "New". The axis is the
+                    ' configuration's own, so a later run finds the word written here.
                     Select Case tmpDBReportConfigGcf.AxisDateTime.CalMethod
-                        Case 1
+                        Case "1", "Old"
                             .AxisDateTime.CalMethod = "Old"
                         Case Else
                             .AxisDateTime.CalMethod = "New"

@@ -222,6 +222,14 @@ Partial Public Class frmChartReport
 	End Sub
 	
 	''' <summary>
+	''' Closing only hides the window, so the main window can show it again and clear it.
+	''' </summary>
+	Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
+		Me.Hide()
+		e.Cancel = True
+	End Sub
+	
+	''' <summary>
 	''' The click position comes from Control.MousePosition converted to chart coordinates, not from
 	''' the event arguments.
 	''' </summary>
