@@ -286,7 +286,7 @@ Public Class DrawUtil
         End Function
 
         ''' <summary>
-        ''' Only the aTextLine labels are drawn here, each starting from a text top of 0; the
+        ''' Only the aTextLine labels are drawn here, one under another from the top of tmpRect; the
         ''' caption is not drawn.
         ''' </summary>
         Public Sub DrawTextBlockInRectangle(ByVal tmpGraphics As Graphics, ByVal tmpRect As Rectangle)
