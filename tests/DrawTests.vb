@@ -43,6 +43,7 @@ Public Class DrawTests
     End Function
 
     Private Function CountPixels(ByVal tmpBitmap As Bitmap, ByVal tmpRect As Rectangle, ByVal tmpTest As Func(Of Color, Boolean)) As Integer
+        CountPixels = 0
         For x As Integer = tmpRect.Left To tmpRect.Right - 1
             For y As Integer = tmpRect.Top To tmpRect.Bottom - 1
                 If tmpTest(tmpBitmap.GetPixel(x, y)) Then CountPixels += 1
@@ -70,39 +71,94 @@ Public Class DrawTests
     End Sub
 
     <Fact>
-    Public Sub ATwoSeriesChartDrawsEachSeriesColourInsideTheAxis()
+    Public Sub ATwoSeriesChartDrawsEachSeriesColourAndTheDemoMarkInsideTheAxis()
         Dim tmpReport = NewChartReport()
         Dim tmpBitmap As New Bitmap(800, 600)
         Dim tmpGraphics = Graphics.FromImage(tmpBitmap)
-        DBReportGlobal.gVersionMode = 1
+        MLDNetUtil.MLInit("DBReportRuntime", "DBReport.set", "DBReportMLText", "DBReportMLMsgBox")
+        DBReportGlobal.gVersionMode = 0
 
         With tmpReport.ChartReportDef
             .Layout(tmpReport, tmpBitmap, tmpGraphics)
             .DrawChart(tmpReport, tmpBitmap, tmpGraphics)
             Assert.True(CountPixels(tmpBitmap, .rectAxis, Function(c) c.R > 200 And c.G < 80 And c.B < 80) > 100)
             Assert.True(CountPixels(tmpBitmap, .rectAxis, Function(c) c.B > 200 And c.R < 80 And c.G < 80) > 100)
+            Assert.True(CountPixels(tmpBitmap, .rectAxis, Function(c) c = Color.FromArgb(211, 211, 211)) > 100)
         End With
     End Sub
 
     <Fact>
-    Public Sub TheCursorMovesFromTheFirstPointToTheLast()
+    Public Sub TheChartWindowsCursorMovesFromTheFirstPointToTheLast()
         Dim tmpReport = NewChartReport()
-        Dim tmpPicture As New PictureBox With {.Size = New Size(800, 600)}
+        Dim tmpForm As New frmChartReport
+        DBReportGlobal.gVersionMode = 1
+        DBReportRuntimeGlobal.gDBReportInfo.aReport = {tmpReport}
+        DBReportRuntimeGlobal.gDBReportInfo.CurReportIndex = 0
+
+        tmpForm.LoadFormObj(Nothing)
+        Assert.Equal("1/72", tmpForm.ToolStripLabelCursorPosition.Text)
+        Assert.Same(tmpReport.ReportDataTable.Rows(0), tmpReport.ChartReportDef.Cursor.CursorDataRowView.Row)
+        tmpForm.ToolStripButtonCursorMoveLast.PerformClick()
+        Assert.Equal("72/72", tmpForm.ToolStripLabelCursorPosition.Text)
+        Assert.False(tmpForm.ToolStripButtonCursorMoveNext.Enabled)
+        Assert.Same(tmpReport.ReportDataTable.Rows(71), tmpReport.ChartReportDef.Cursor.CursorDataRowView.Row)
+        Assert.Equal(12.1, tmpReport.ChartReportDef.Cursor.aDataLabelInfo(1).Data, 6)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheChartWindowHidesItForTheMainWindowToShowAgain()
+        Dim tmpForm As New frmChartReport
+        tmpForm.Show()
+        tmpForm.Close()
+        Assert.False(tmpForm.IsDisposed)
+        Assert.False(tmpForm.Visible)
+        tmpForm.Show()
+        Assert.True(tmpForm.Visible)
+        tmpForm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AnXYLineBreaksOnlyWhereTheTimeGapPassesTheContinuityInterval()
+        Dim tmpReport As New DBReportInfoUtil.DBReportInfoReport
+        Dim tmpTable As New DataTable("XY")
         Dim tmpBitmap As New Bitmap(800, 600)
         Dim tmpGraphics = Graphics.FromImage(tmpBitmap)
-        DBReportGlobal.gVersionMode = 1
-
+        tmpTable.Columns.Add("ReadTime", GetType(Date))
+        tmpTable.Columns.Add("X", GetType(Double))
+        tmpTable.Columns.Add("Y", GetType(Double))
+        For Each tmpMinute In {0, 1, 11}
+            tmpTable.Rows.Add(#5/1/2024#.AddMinutes(tmpMinute), tmpMinute, 5)
+        Next
+        tmpReport.DateTimeDef.KeyDateTimeFieldName = "ReadTime"
+        tmpReport.ReportDataTable = tmpTable
         With tmpReport.ChartReportDef
-            For Each tmpPosition In {0, .CurChartDataView.Count - 1}
-                .Cursor.CursorPosition = tmpPosition
-                .Layout(tmpReport, tmpPicture, tmpGraphics)
-                .DrawChart(tmpReport, tmpPicture, tmpGraphics)
-                Assert.Same(.CurChartDataView(tmpPosition).Row, .Cursor.CursorDataRowView.Row)
-                Assert.Equal(CDbl(.CurChartDataView(tmpPosition)("T2")), .Cursor.aDataLabelInfo(1).Data)
-                Dim tmpX As Integer = .AxisDateTime.GetPos(.CurChartDataView(tmpPosition)("ReadTime"))
-                Assert.True(CountPixels(tmpBitmap, New Rectangle(tmpX - 1, .rectAxis.Bottom - 40, 3, 30), Function(c) c.G > 200 And c.R < 180) > 20)
-            Next
+            .ChartType = "XYChart"
+            .AxisX = New ChartReport.Axis
+            .AxisY = New ChartReport.Axis
+            .XYDataSeriesDef = New ChartReport.XYDataSeriesDef With {.XDataColumnName = "X", .YDataColumnName = "Y", .bLine = True, .LinePen = New Pen(Color.Red, 2)}
+            .DateTimeIntervalForContinuousData = New DateTimeUtil.DateTimeInterval(5, "Minute")
+            .CurChartDataView = tmpTable.DefaultView
+            .Prepare(tmpReport, tmpTable, Now, Now)
+            .Layout(tmpReport, tmpBitmap, tmpGraphics)
+            .DrawXYDataSeries(tmpGraphics, "ReadTime")
+            Dim tmpIsRed As Func(Of Color, Boolean) = Function(c) c.R > 200 And c.G < 80
+            Assert.True(CountPixels(tmpBitmap, Rectangle.Round(New RectangleF(.GetXYPointF(0.5, 5), New SizeF(1, 1))), tmpIsRed) > 0)
+            Assert.Equal(0, CountPixels(tmpBitmap, Rectangle.Round(New RectangleF(.GetXYPointF(6, 5), New SizeF(1, 1))), tmpIsRed))
         End With
+    End Sub
+
+    <Fact>
+    Public Sub AChartBuiltAgainFromItsSettingsKeepsTheTimeAxisMethod()
+        MLDNetUtil.MLInit("DBReportRuntime", "DBReport.set", "DBReportMLText", "DBReportMLMsgBox")
+        Dim tmpInfo As New DBReportConfigClassUtil.DBReportConfigReportInfo
+        Dim tmpReport As New DBReportInfoUtil.DBReportInfoReport
+        tmpInfo.DBReportConfigGcf.ChartType = "DateTimeChart"
+        tmpInfo.DBReportConfigGcf.AxisDateTime.CalMethod = "1"
+
+        For i As Integer = 1 To 2
+            Call New DBReportConfigClassUtil().GenChartReportDef(tmpReport, tmpInfo)
+            Assert.Equal("Old", tmpReport.ChartReportDef.AxisDateTime.CalMethod)
+        Next
     End Sub
 
     <Fact>
