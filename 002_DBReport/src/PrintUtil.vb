@@ -75,7 +75,7 @@ Public Module PrintUtil
         Dim s As String
         Dim PreviewControl As New PrintPreviewControl
         Dim Tb As New ToolBar
-        Dim TS As New ToolStrip
+        Dim TS As ToolStrip = Nothing
 
         If PrepareToPrint() = False Then Exit Sub
 
@@ -87,6 +87,7 @@ Public Module PrintUtil
                 s = s & TypeName(c) & vbCrLf
                 If TypeName(c) = "PrintPreviewControl" Then PreviewControl = CType(c, PrintPreviewControl)
                 If TypeName(c) = "ToolStrip" Then TS = CType(c, ToolStrip)
+                If TypeOf c Is ToolBar Then Tb = CType(c, ToolBar)
             Next c
 
             If PreviewControl IsNot Nothing Then
@@ -124,6 +125,8 @@ Public Module PrintUtil
                     TS.Items(0).Enabled = False
                 End If
             End If
+            ' A dialog with a ToolBar (as under Mono) has its Print button first.
+            If gVersionMode = 0 And Tb.Buttons.Count > 0 Then Tb.Buttons(0).Enabled = False
 
             .Document = gDBReportInfo.pd
             .ShowDialog()
