@@ -18,6 +18,10 @@ Partial Public Class frmRuntimeMain
         ToolStripQueryFieldData3.Width = Me.Width
         ToolStripQueryText.Width = Me.Width
         ToolStripQueryReport.Width = Me.Width
+        ' Mono lays a tool-strip text box out at the width of its text; the box's own minimum keeps its set width.
+        For Each tmpTextBox As ToolStripTextBox In New ToolStripTextBox() {txtDBFilePath, txtSQLServerName, txtSQLServerDatabaseName, txtSQLServerUserID, txtSQLServerPassword, txtOracleServiceName, txtOracleUserName, txtOraclePassword, ToolStriptxtQueryText1, ToolStriptxtQueryText2, ToolStriptxtQueryText3}
+            tmpTextBox.TextBox.MinimumSize = tmpTextBox.Size
+        Next
 
     End Sub
 
