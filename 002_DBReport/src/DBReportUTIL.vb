@@ -80,6 +80,8 @@ Public Module DBReportUtil
         tmpString = "\Project\" & tmpProjectName & "\"
 
         tmpRelativeFilePath = tmpFilePath
+        ' A file dialog gives the path with the system's separator, "/" under Mono.
+        tmpFilePath = Replace(tmpFilePath, IO.Path.DirectorySeparatorChar, "\")
         If tmpFilePath.Length = 0 Then
         Else
             FindBegin = InStr(tmpFilePath, tmpString)
