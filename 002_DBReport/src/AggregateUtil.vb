@@ -975,7 +975,7 @@ Public Class AggregateUtil
                     ' its method, INT included. ReplaceBlankUtil and RegressUtil act on this mark.
                     For tmpColumnIndex = 0 To tmpTotalColumnCount - 1
                         If tmpSourceDataTable.Columns(tmpColumnIndex).ColumnName = DateTimeFieldName Then
-                            tmpColumnDataInfoArray(tmpColumnIndex).Data = tmpStartDateTime
+                            tmpColumnDataInfoArray(tmpColumnIndex).Data = IIf(UCase(aColumnAggregationDef(tmpColumnIndex).AggregateMethod) = "NEW", tmpEndDateTime, tmpStartDateTime)
                         Else
                             tmpColumnDataInfoArray(tmpColumnIndex).Data = DefaultNoRecordMark
                         End If
