@@ -43,6 +43,31 @@ Public Class ReportJobsTests
     End Function
 
     <Fact>
+    Public Sub TheGridShowsTheRowsOfTheDateRangeNarrowedByTheFieldAndTextFilters()
+        Dim r = NewTextReport("ReportJobsFilters", "0,A,1", "60,A,2", "120,B,3", "180,A,4", "240,A,5")
+        Dim f = NewMainWindow(r)
+        Dim tmpDates As New QueryForFormUtil.QueryDateTimeDefForForm
+        r.DateTimeDef.DateOrderType = 2
+        With r.DataQuery
+            .QueryDateTimeType = 1
+            .QueryDateTimeFromDetailMode = New DBReportConfigClassUtil().Date2QueryDateTimeDef(#5/1/2024 1:00:00 AM#)
+            .QueryDateTimeToDetailMode = New DBReportConfigClassUtil().Date2QueryDateTimeDef(#5/1/2024 4:00:00 AM#)
+            .aQueryFieldDataDef = {New QueryForFormUtil.QueryFieldDataDef With {.FieldName = "Site", .FieldType = "C", .FieldData = "A", .Op = "=", .PrefixOp = "AND", .IsEnabled = True}}
+            .UserDefFilterStr = "[V] > {1}"
+            .aQueryVariable = {New QueryForFormUtil.QueryVariable With {.Name = "1", .Type = "N", .Content = "2", .UIControl = "TEXT"}}
+            tmpDates.mkToolStripQueryDateTimeButtons(.QueryDateTimeFromDetailMode, 2, False, f.ToolStripQueryDateTimeA, Nothing, 1, 7)
+            tmpDates.mkToolStripQueryDateTimeButtons(.QueryDateTimeToDetailMode, 2, False, f.ToolStripQueryDateTimeA, Nothing, 14, 20)
+        End With
+        f.ToolStripQueryDateTimeA.Visible = True
+        f.mkToolStripQueryFieldData()
+        f.mkToolStripQueryText()
+
+        f.btnQueryReport.PerformClick()
+        Assert.Equal({#5/1/2024 3:00:00 AM#}, r.ReportDataTable.Rows.Cast(Of DataRow).Select(Function(d) d("T")))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ExportIsOffInDemoModeAndWritesTheGridsRowsToCsvAndXmlBehindTheLicence()
         Dim r = NewTextReport("ReportJobsExport", "0,A,1.5", "60,B,2", "120,A,3.25")
         Dim f = NewMainWindow(r)
