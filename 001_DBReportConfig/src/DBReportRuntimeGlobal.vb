@@ -19,6 +19,13 @@ Friend Class DBReportRuntimeGlobal
     Public Shared gCurDBReportGroup As DBReportConfigClassUtil.DBReportGroup = New DBReportConfigClassUtil.DBReportGroup()
 
     Public Shared gDBReportInfo As DBReportInfoUtil.DBReportInfo = New DBReportInfoUtil.DBReportInfo()
+
+    ''' <summary>DBReportConfigReportInfo.DateTimeQueryMode: 0 none, 1 from/to, 2 picked from a list.</summary>
+    Public Enum DateTimeQueryModeDef
+        QueryNothing = 0
+        FromTo = 1
+        SelectionList = 2
+    End Enum
     '--------------------------------------------------------------------------------
     ' Function :   GetDataBaseInfo
     '--------------------------------------------------------------------------------

@@ -46,15 +46,15 @@ Partial Public Class frmConfigGcf
             txtAxisYTitle.Text = .AxisY.Title.Text
             mAxisYTitleAttr.Font = .AxisY.Title.Font
             mAxisYTitleAttr.Brush = .AxisY.Title.Brush
-            ' Far is stored as "L" and Near as "R". Every alignment Select in this method uses
+            ' Near is stored as "L" and Far as "R". Every alignment Select in this method uses
             ' this same mapping, so change them together. Any other alignment value leaves the
             ' field's previous Alignment unchanged.
             Select Case .AxisY.Title.Alignment
-                Case ChartReport.Constant.enuChartTextAlignment.Far
+                Case ChartReport.Constant.enuChartTextAlignment.Near
                     mAxisYTitleAttr.Alignment = "L"
                 Case ChartReport.Constant.enuChartTextAlignment.Center
                     mAxisYTitleAttr.Alignment = "C"
-                Case ChartReport.Constant.enuChartTextAlignment.Near
+                Case ChartReport.Constant.enuChartTextAlignment.Far
                     mAxisYTitleAttr.Alignment = "R"
             End Select
             lblAxisYTitleAttr.Text = tmpUtil.GenTextAttrStringByTextAttr(mAxisYTitleAttr)
@@ -95,11 +95,11 @@ Partial Public Class frmConfigGcf
                 mAxisYTickLabelAttr.Font = .AxisY.TickLabel.Font
                 mAxisYTickLabelAttr.Brush = .AxisY.TickLabel.Brush
                 Select Case .AxisY.TickLabel.Alignment
-                    Case ChartReport.Constant.enuChartTextAlignment.Far
+                    Case ChartReport.Constant.enuChartTextAlignment.Near
                         mAxisYTickLabelAttr.Alignment = "L"
                     Case ChartReport.Constant.enuChartTextAlignment.Center
                         mAxisYTickLabelAttr.Alignment = "C"
-                    Case ChartReport.Constant.enuChartTextAlignment.Near
+                    Case ChartReport.Constant.enuChartTextAlignment.Far
                         mAxisYTickLabelAttr.Alignment = "R"
                 End Select
                 lblAxisYMajorTickLabelAttr.Text = tmpUtil.GenTextAttrStringByTextAttr(mAxisYTickLabelAttr)
@@ -115,11 +115,11 @@ Partial Public Class frmConfigGcf
             mAxisXTitleAttr.Font = .AxisDateTime.Title.Font
             mAxisXTitleAttr.Brush = .AxisDateTime.Title.Brush
             Select Case .AxisDateTime.Title.Alignment
-                Case ChartReport.Constant.enuChartTextAlignment.Far
+                Case ChartReport.Constant.enuChartTextAlignment.Near
                     mAxisXTitleAttr.Alignment = "L"
                 Case ChartReport.Constant.enuChartTextAlignment.Center
                     mAxisXTitleAttr.Alignment = "C"
-                Case ChartReport.Constant.enuChartTextAlignment.Near
+                Case ChartReport.Constant.enuChartTextAlignment.Far
                     mAxisXTitleAttr.Alignment = "R"
             End Select
             lblAxisXTitleAttr.Text = tmpUtil.GenTextAttrStringByTextAttr(mAxisXTitleAttr)
@@ -146,11 +146,11 @@ Partial Public Class frmConfigGcf
                 mAxisXTickLabelAttr.Font = .AxisDateTime.TickLabel.Font
                 mAxisXTickLabelAttr.Brush = .AxisDateTime.TickLabel.Brush
                 Select Case .AxisDateTime.TickLabel.Alignment
-                    Case ChartReport.Constant.enuChartTextAlignment.Far
+                    Case ChartReport.Constant.enuChartTextAlignment.Near
                         mAxisXTickLabelAttr.Alignment = "L"
                     Case ChartReport.Constant.enuChartTextAlignment.Center
                         mAxisXTickLabelAttr.Alignment = "C"
-                    Case ChartReport.Constant.enuChartTextAlignment.Near
+                    Case ChartReport.Constant.enuChartTextAlignment.Far
                         mAxisXTickLabelAttr.Alignment = "R"
                 End Select
                 lblAxisXMajorTickLabelAttr.Text = tmpUtil.GenTextAttrStringByTextAttr(mAxisXTickLabelAttr)
@@ -171,11 +171,11 @@ Partial Public Class frmConfigGcf
                 mAxisDateTimeDataLabelAttr.Font = .AxisDateTime.DataLabel.Font
                 mAxisDateTimeDataLabelAttr.Brush = .AxisDateTime.DataLabel.Brush
                 Select Case .AxisDateTime.DataLabel.Alignment
-                    Case ChartReport.Constant.enuChartTextAlignment.Far
+                    Case ChartReport.Constant.enuChartTextAlignment.Near
                         mAxisDateTimeDataLabelAttr.Alignment = "L"
                     Case ChartReport.Constant.enuChartTextAlignment.Center
                         mAxisDateTimeDataLabelAttr.Alignment = "C"
-                    Case ChartReport.Constant.enuChartTextAlignment.Near
+                    Case ChartReport.Constant.enuChartTextAlignment.Far
                         mAxisDateTimeDataLabelAttr.Alignment = "R"
                 End Select
                 lblDataLabelAttr.Text = tmpUtil.GenTextAttrStringByTextAttr(mAxisDateTimeDataLabelAttr)
@@ -206,11 +206,11 @@ Partial Public Class frmConfigGcf
                     mLegendTitleAttr.Font = .Caption.Font
                     mLegendTitleAttr.Brush = .Caption.Brush
                     Select Case .Caption.Alignment
-                        Case ChartReport.Constant.enuChartTextAlignment.Far
+                        Case ChartReport.Constant.enuChartTextAlignment.Near
                             mLegendTitleAttr.Alignment = "L"
                         Case ChartReport.Constant.enuChartTextAlignment.Center
                             mLegendTitleAttr.Alignment = "C"
-                        Case ChartReport.Constant.enuChartTextAlignment.Near
+                        Case ChartReport.Constant.enuChartTextAlignment.Far
                             mLegendTitleAttr.Alignment = "R"
                     End Select
                     lblLegendTitleAttr.Text = tmpUtil.GenTextAttrStringByTextAttr(mLegendTitleAttr)

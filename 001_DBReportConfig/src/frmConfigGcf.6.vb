@@ -77,21 +77,21 @@ Partial Public Class frmConfigGcf
             ' Any other value is shown as Newest, but the Tag below still keeps the raw number.
             Select Case .CalMethod
                 Case 0
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Newest", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Newest", False)
                 Case 1
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Oldest", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Oldest", False)
                 Case 2
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Average", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Average", False)
                 Case 3
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Maximum", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Maximum", False)
                 Case 4
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Minimum", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Minimum", False)
                 Case 5
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Sum", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Sum", False)
                 Case 6
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Int", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Int", False)
                 Case Else
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Newest", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Newest", False)
             End Select
             tmpListViewItem.SubItems(18).Text = tmpCalMethodStr 'Calulate Method
 
@@ -133,9 +133,9 @@ Partial Public Class frmConfigGcf
             ' the Tag still records the raw value.
             Select Case .RegressMethod
                 Case 0
-                    tmpListViewItem.SubItems(19).Text = BELVIRELNetUtil.MLText("strNoRegression", False)
+                    tmpListViewItem.SubItems(19).Text = MLDNetUtil.MLText("strNoRegression", False)
                 Case 1
-                    tmpListViewItem.SubItems(19).Text = BELVIRELNetUtil.MLText("strLinearRegression", False)
+                    tmpListViewItem.SubItems(19).Text = MLDNetUtil.MLText("strLinearRegression", False)
             End Select
             tmpStr = .RegressMethod & ":"
             If .bAutoRegressionForNoRecord Then
@@ -309,21 +309,21 @@ Partial Public Class frmConfigGcf
             Dim tmpCalMethodStr As String
             Select Case .cmbFieldCalMethod.SelectedIndex - 1
                 Case 0
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Newest", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Newest", False)
                 Case 1
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Oldest", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Oldest", False)
                 Case 2
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Average", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Average", False)
                 Case 3
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Maximum", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Maximum", False)
                 Case 4
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Minimum", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Minimum", False)
                 Case 5
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Sum", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Sum", False)
                 Case 6
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Int", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Int", False)
                 Case Else
-                    tmpCalMethodStr = BELVIRELNetUtil.MLText("strCalMethod_Newest", False)
+                    tmpCalMethodStr = MLDNetUtil.MLText("strCalMethod_Newest", False)
             End Select
             tmpListViewItem.SubItems(18).Text = tmpCalMethodStr 'Calulate Method
 
@@ -351,10 +351,10 @@ Partial Public Class frmConfigGcf
                 ' The checkbox maps to RegressMethod 1 (linear) or 0 (none), the only two methods
                 ' PutColumn2ListItem displays.
                 tmpStr = "1" & ":"
-                tmpListViewItem.SubItems(19).Text = BELVIRELNetUtil.MLText("strLinearRegression", False)
+                tmpListViewItem.SubItems(19).Text = MLDNetUtil.MLText("strLinearRegression", False)
             Else
                 tmpStr = "0" & ":"
-                tmpListViewItem.SubItems(19).Text = BELVIRELNetUtil.MLText("strNoRegression", False) 'No Regression
+                tmpListViewItem.SubItems(19).Text = MLDNetUtil.MLText("strNoRegression", False) 'No Regression
             End If
             If .chkRegressNoRecord.Checked Then
                 tmpStr = tmpStr & "1" & ":"
@@ -445,7 +445,7 @@ Partial Public Class frmConfigGcf
         tmpDataName = lstDataSeries.SelectedItems(0).Text
 
         Dim retval As MsgBoxResult
-        BELVIRELNetUtil.MLMsgBox(vbYesNo Or vbQuestion, "msgChartDataSeriesDelete", retval, tmpDataName)
+        MLDNetUtil.MLMsgBox(vbYesNo Or vbQuestion, "msgChartDataSeriesDelete", retval, tmpDataName)
 
         If retval = MsgBoxResult.Yes Then
             DelDataSeries()
@@ -516,7 +516,7 @@ Partial Public Class frmConfigGcf
     ''' state.
     ''' </summary>
     Private Sub chkEnableAggregation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEnableAggregation.Click
-        Dim tmpBELVIRELNetUtil As New BELVIRELNetUtil
+        Dim tmpBELVIRELNetUtil As New MLDNetUtil
         Dim retval As MsgBoxResult
         If chkEnableAggregation.Checked = True Then
             groupInterval.Enabled = True
@@ -527,39 +527,39 @@ Partial Public Class frmConfigGcf
                 Select Case .DateTimeQueryMode
                     Case DBReportRuntimeGlobal.DateTimeQueryModeDef.QueryNothing
                         cmbIntervalValue.Text = 1
-                        cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Day", False)
+                        cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Day", False)
                     Case DBReportRuntimeGlobal.DateTimeQueryModeDef.FromTo
                         Select Case UCase(.QueryDateTimeFromToStyle)
                             Case "FROMYEARTOYEAR"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Month", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Month", False)
                             Case "FROMMONTHTOMONTH"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Day", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Day", False)
                             Case "FROMDAYTODAY"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Hour", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Hour", False)
                             Case "FROMHOURTOHOUR"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Minute", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Minute", False)
                             Case "FROMMINUTETOMINUTE"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Second", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Second", False)
                         End Select
                     Case DBReportRuntimeGlobal.DateTimeQueryModeDef.SelectionList
                         Select Case UCase(.QueryDateTimeSelectStyle)
                             Case "YEAR"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Month", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Month", False)
                             Case "MONTH"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Day", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Day", False)
                             Case "DAY"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Hour", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Hour", False)
                             Case "HOUR"
                                 cmbIntervalValue.Text = 1
-                                cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Minute", False)
+                                cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Minute", False)
                         End Select
                 End Select
             End With
@@ -573,39 +573,39 @@ Partial Public Class frmConfigGcf
                     Select Case .DateTimeQueryMode
                         Case DBReportRuntimeGlobal.DateTimeQueryModeDef.QueryNothing
                             cmbIntervalValue.Text = 1
-                            cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Day", False)
+                            cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Day", False)
                         Case DBReportRuntimeGlobal.DateTimeQueryModeDef.FromTo
                             Select Case UCase(.QueryDateTimeFromToStyle)
                                 Case "FROMYEARTOYEAR"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Month", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Month", False)
                                 Case "FROMMONTHTOMONTH"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Day", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Day", False)
                                 Case "FROMDAYTODAY"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Hour", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Hour", False)
                                 Case "FROMHOURTOHOUR"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Minute", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Minute", False)
                                 Case "FROMMINUTETOMINUTE"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Second", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Second", False)
                             End Select
                         Case DBReportRuntimeGlobal.DateTimeQueryModeDef.SelectionList
                             Select Case UCase(.QueryDateTimeSelectStyle)
                                 Case "YEAR"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Month", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Month", False)
                                 Case "MONTH"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Day", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Day", False)
                                 Case "DAY"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Hour", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Hour", False)
                                 Case "HOUR"
                                     cmbIntervalValue.Text = 1
-                                    cmbIntervalUnit.Text = BELVIRELNetUtil.MLText("strIntervalUnit_Minute", False)
+                                    cmbIntervalUnit.Text = MLDNetUtil.MLText("strIntervalUnit_Minute", False)
                             End Select
                     End Select
                 End With

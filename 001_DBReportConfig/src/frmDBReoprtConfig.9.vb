@@ -137,7 +137,7 @@ Partial Public Class frmDBReoprtConfig
         ' afterwards.
         ptrTreeNodeParent = mSelectedNode.Parent
 
-        BELVIRELNetUtil.MLMsgBox(MsgBoxStyle.Question + _
+        MLDNetUtil.MLMsgBox(MsgBoxStyle.Question + _
                             MsgBoxStyle.YesNo, _
                             "msgReportDelete", _
                             vBtn, _
@@ -169,7 +169,7 @@ Partial Public Class frmDBReoprtConfig
 
         Dim vBtn As MsgBoxResult
         
-        BELVIRELNetUtil.MLMsgBox(MsgBoxStyle.Question + MsgBoxStyle.YesNo, _
+        MLDNetUtil.MLMsgBox(MsgBoxStyle.Question + MsgBoxStyle.YesNo, _
                             "msgGroupDelete", _
                             vBtn, _
                             tmpGroupName)
@@ -211,12 +211,12 @@ Partial Public Class frmDBReoprtConfig
         If gIsModified Then
             'messagebox for saving unsave project
 
-            BELVIRELNetUtil.MLMsgBox(MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, _
+            MLDNetUtil.MLMsgBox(MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, _
                                 "msgIsSaveProject", _
                                 vBtn, _
-                                BELVIRELNetUtil.MLText("strProjCloseCaption", False), _
+                                MLDNetUtil.MLText("strProjCloseCaption", False), _
                                 gProjectName, _
-                                BELVIRELNetUtil.MLText("strProjCloseCaption", False))
+                                MLDNetUtil.MLText("strProjCloseCaption", False))
 
             ' No closes without saving; Cancel keeps the form open and skips CloseProject.
             Select Case vBtn
@@ -354,7 +354,7 @@ Partial Public Class frmDBReoprtConfig
 
             Select Case UCase(aryStr(1))
                 Case "GROUP"
-                    BELVIRELNetUtil.MLMsgBox(MsgBoxStyle.Critical, _
+                    MLDNetUtil.MLMsgBox(MsgBoxStyle.Critical, _
                                         "msgGroupNameEmpty", _
                                         vBtn)
 
@@ -362,7 +362,7 @@ Partial Public Class frmDBReoprtConfig
                     e.CancelEdit = True
 
                 Case "REPORT"
-                    BELVIRELNetUtil.MLMsgBox(MsgBoxStyle.Critical, _
+                    MLDNetUtil.MLMsgBox(MsgBoxStyle.Critical, _
                                         "msgReportNameEmpty", _
                                         vBtn)
 
@@ -398,7 +398,7 @@ Partial Public Class frmDBReoprtConfig
                 If DBReportConfigUtil.IsGroupNameExist(strNewNodeText) Then
 
 
-                    BELVIRELNetUtil.MLMsgBox(MsgBoxStyle.Critical, _
+                    MLDNetUtil.MLMsgBox(MsgBoxStyle.Critical, _
                                         "msgGroupNameExist", _
                                         vBtn, _
                                         strNewNodeText)
@@ -466,7 +466,7 @@ Partial Public Class frmDBReoprtConfig
                                                         strNewNodeText) Then
 
 
-                    BELVIRELNetUtil.MLMsgBox(MsgBoxStyle.Critical, _
+                    MLDNetUtil.MLMsgBox(MsgBoxStyle.Critical, _
                                         "msgReportNameExist", _
                                         vBtn, _
                                         strNewNodeText)

@@ -944,7 +944,7 @@ Public Class DBReportInfoUtil
             If IsTableExist = False Then
                 MsgBox("The table[" & tmpTableName & "] is not exist!", vbCritical, Application.ProductName)
                 PrepareDataSource = False
-                DBReportRuntimeMain.sysExit()
+                sysExit()
             End If
 
             'Create DataAdapter

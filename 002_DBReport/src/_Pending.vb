@@ -128,7 +128,7 @@ Public Class OleDBDNetUtil
     Public Shared Function IsOleDbTableExist(ByVal c As OleDb.OleDbConnection, ByVal t As String) As Boolean
         Throw New NotImplementedException()
     End Function
-    Public Shared Function GetOleDbTableNames(ByVal c As OleDb.OleDbConnection) As DataTable
+    Public Shared Function GetOleDbTableNames(ByVal c As OleDb.OleDbConnection, ByVal b As Boolean) As String()
         Throw New NotImplementedException()
     End Function
     Public Shared Function GetOleDbTableSchema(ByVal c As OleDb.OleDbConnection, ByVal t As String) As DataTable
