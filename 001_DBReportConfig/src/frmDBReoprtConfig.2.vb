@@ -245,7 +245,6 @@ Partial Public Class frmDBReoprtConfig
         Me.dbGridConfigRight.HeaderForeColor = System.Drawing.SystemColors.ControlText
         Me.dbGridConfigRight.Name = "dbGridConfigRight"
         Me.dbGridConfigRight.ReadOnly = True
-        Me.dbGridConfigRight.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.tableStyleGroup, Me.tableStyleReport, Me.tableStyleItemValue})
         '
         'tableStyleGroup
         '
@@ -315,6 +314,7 @@ Partial Public Class frmDBReoprtConfig
         resources.ApplyResources(Me.DataGridTextBoxColumn8, "DataGridTextBoxColumn8")
         Me.DataGridTextBoxColumn8.Format = ""
         Me.DataGridTextBoxColumn8.FormatInfo = Nothing
+        Me.dbGridConfigRight.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.tableStyleGroup, Me.tableStyleReport, Me.tableStyleItemValue})
         '
         'ImageList
         '

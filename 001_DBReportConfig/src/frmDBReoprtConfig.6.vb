@@ -380,6 +380,8 @@ Partial Public Class frmDBReoprtConfig
 
       ' The grid ends up with exactly one style, the shared gTableStyle entry for this index.
       mTableStyle = gTableStyle(tmpVisibleIndex)
+      ' The grid's tables have no name, so the one style shown maps the empty name.
+      mTableStyle.MappingName = ""
       tmpDataGrid = Me.dbGridConfigRight
 
       With tmpDataGrid
