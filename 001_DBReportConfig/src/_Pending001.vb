@@ -2,6 +2,9 @@
 Public Class frmConfigBasic
     Inherits System.Windows.Forms.Form
     Public mIsOK As Boolean
+    Protected Overrides Sub OnShown(ByVal e As EventArgs)
+        Me.Hide()
+    End Sub
     Public Sub LoadFormObj(ByVal tmpGroupIndex As Integer, ByVal tmpReportIndex As Integer)
         mIsOK = False
     End Sub
@@ -10,6 +13,9 @@ End Class
 Public Class frmConfigTcfColumnList
     Inherits System.Windows.Forms.Form
     Public mIsOK As Boolean
+    Protected Overrides Sub OnShown(ByVal e As EventArgs)
+        Me.Hide()
+    End Sub
     Public Sub LoadFormObj(ByVal tmpGroupIndex As Integer, ByVal tmpReportIndex As Integer, ByVal tmpSelectedTabPageIndex As Integer)
         mIsOK = False
     End Sub
@@ -18,6 +24,9 @@ End Class
 Public Class frmConfigGcf_XY
     Inherits System.Windows.Forms.Form
     Public mIsOK As Boolean
+    Protected Overrides Sub OnShown(ByVal e As EventArgs)
+        Me.Hide()
+    End Sub
     Public Sub LoadFormObj(ByVal tmpGroupIndex As Integer, ByVal tmpReportIndex As Integer, ByVal tmpSelectedTabPageIndex As Integer)
         mIsOK = False
     End Sub
@@ -26,6 +35,9 @@ End Class
 Public Class frmConfigDataSeries
     Inherits System.Windows.Forms.Form
     Public mIsOK As Boolean
+    Protected Overrides Sub OnShown(ByVal e As EventArgs)
+        Me.Hide()
+    End Sub
     Public mTextAttr As New DBReportConfigClassUtil.DBReportConfigTextAttr
     Friend cmbFieldName As New ComboBox
     Friend txtLegendText As New TextBox

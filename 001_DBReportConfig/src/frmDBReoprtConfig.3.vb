@@ -51,6 +51,9 @@ Partial Public Class frmDBReoprtConfig
         ' ContextMenu.Show takes a position relative to the control, so the mouse position in tree
         ' coordinates is passed as it is.
         cmnutvDBReport.Show(tvDBReport, screenPoint)
+        ' Under Mono a dialog opened from one of the menu's items leaves the form disabled when
+        ' Show returns, and the tree then takes no more clicks.
+        Me.Enabled = True
 
         '----------------------------------------------------------------
         Dim tmpNodeTag As String

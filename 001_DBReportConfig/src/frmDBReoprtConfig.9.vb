@@ -478,6 +478,7 @@ Partial Public Class frmDBReoprtConfig
 
                 With gDBReportConfig
                     .aGroup(mSelectedGroupIndex).aDBReport(mSelectedReportIndex).ReportName = strNewNodeText
+                    .aGroup(mSelectedGroupIndex).aDBReport(mSelectedReportIndex).Name = strNewNodeText
                 End With
 
                 'xml
@@ -624,7 +625,10 @@ Partial Public Class frmDBReoprtConfig
         End If
 
         'paste report
-        PasteReport(tmpGroupName, ptrDBReportConfigReportInfo)
+        If PasteReport(tmpGroupName, ptrDBReportConfigReportInfo) Then
+            gIsModified = True
+            gfrmDBReportConfigMain.mnuFileSave.Enabled = True
+        End If
 
     End Sub
 
