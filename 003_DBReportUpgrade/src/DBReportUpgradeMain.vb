@@ -18,7 +18,7 @@ Module DBReportUpgradeMain
         Call GetLanguageCID()
         gDBReportSystemSetingsFilePath = "DBReport.set"
 
-        Call MLInit("DBReportUpgrade", "DBReport.Set", "DBReportMLText", "DBReportMLMsgBox", ".")
+        Call MLInit("DBReportUpgrade", gDBReportSystemSetingsFilePath, "DBReportMLText", "DBReportMLMsgBox", ".")
         Call NewDBReportUpgradeForms()
         Call NewDBReportForms()
 

@@ -73,8 +73,6 @@ Module UpgradeDBReportSettingsUtil
 
         TransFile2DB = False
         Dim TransFile2DBSuccess As Boolean = False
-        'Change the current directory path
-        System.IO.Directory.SetCurrentDirectory(System.Windows.Forms.Application.StartupPath)
         strRegFilePath = System.Windows.Forms.Application.StartupPath & "\DBReport.rpl"
         ' A missing category file returns False before the database is touched.
         If System.IO.File.Exists(tmpCatFilePath) = False Then Exit Function

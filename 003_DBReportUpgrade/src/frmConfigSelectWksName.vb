@@ -13,7 +13,7 @@ Public Class frmConfigSelectWksName
     End Sub
 
     ''' <summary>
-    ''' Lists each subfolder of ..\Project\&lt;project&gt;\CFG as a workstation, using a path
+    ''' Lists each subfolder of ..\Project\&lt;project&gt;\cfg as a workstation, using a path
     ''' relative to the current directory. mIsOK and mWksName are reset so a cancelled or closed
     ''' dialog returns no name.
     ''' </summary>
@@ -23,7 +23,7 @@ Public Class frmConfigSelectWksName
         lvWksList.SmallImageList = ImageList
         lvWksList.Items.Clear()
         mWksName = Space(0)
-        tmpWorkStation = Dir("..\Project\" & tmpProjName & "\CFG\*.", FileAttribute.Directory)
+        tmpWorkStation = Dir("..\Project\" & tmpProjName & "\cfg\*.", FileAttribute.Directory)
         ' Dir returns an empty string when no entries remain, so a missing folder leaves the list
         ' empty.
         Do Until Len(tmpWorkStation) = 0
