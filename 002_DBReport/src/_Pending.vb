@@ -114,28 +114,6 @@ Public Class DBReportSettingUtil
     End Function
 End Class
 
-Public Class OleDBDNetUtil
-    Public Shared OleDbDNetUtilErrMsg As String = ""
-    Public Shared Function OpenMDBOleDbConnection(ByVal p As String, ByVal u As String, ByVal w As String) As OleDb.OleDbConnection
-        Throw New NotImplementedException()
-    End Function
-    Public Shared Function OpenOleDbConnection(ByVal c As String) As OleDb.OleDbConnection
-        Throw New NotImplementedException()
-    End Function
-    Public Shared Function OpenMDBOleDbDataTable(ByVal c As OleDb.OleDbConnection, ByVal t As String, ByVal s As String, ByRef a As OleDb.OleDbDataAdapter, Optional ByRef b As OleDb.OleDbCommandBuilder = Nothing) As DataTable
-        Throw New NotImplementedException()
-    End Function
-    Public Shared Function IsOleDbTableExist(ByVal c As OleDb.OleDbConnection, ByVal t As String) As Boolean
-        Throw New NotImplementedException()
-    End Function
-    Public Shared Function GetOleDbTableNames(ByVal c As OleDb.OleDbConnection) As DataTable
-        Throw New NotImplementedException()
-    End Function
-    Public Shared Function GetOleDbTableSchema(ByVal c As OleDb.OleDbConnection, ByVal t As String) As DataTable
-        Throw New NotImplementedException()
-    End Function
-End Class
-
 Partial Public Class DrawUtil
     Public Sub DrawDataSymbol(ByVal g As Graphics, ByVal p As PointF, ByVal s As DataSymbol, ByVal r As Rectangle)
         Throw New NotImplementedException()
