@@ -2,8 +2,6 @@ Imports DBReportUpgrade
 
 ' The test project's root namespace is DBReport, so names that 002 also has are written out in full.
 
-' Changes the current folder for a while: tests that do so share this collection, so they do not run side by side.
-<Collection("CurrentDirectory")>
 Public Class UpgradeTests
 
     <Fact>

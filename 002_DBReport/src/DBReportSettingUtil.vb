@@ -522,16 +522,6 @@ Public Class DBReportSettingUtil
     End Function
 
     ''' <summary>
-    ''' A path stored relative to the programs' folder, as Transfer2RelativeFilePath keeps it
-    ''' ("..\Project\&lt;project&gt;\..."), becomes a full path under gAppDir with this system's
-    ''' separators. Any other path, a server name or an empty text is returned as it is.
-    ''' </summary>
-    Public Function GetRealFilePath(ByVal tmpPath As String) As String
-        If Left(tmpPath, 2) <> ".." Then Return tmpPath
-        Return IO.Path.GetFullPath(IO.Path.Combine(DBReportGlobal.gAppDir, tmpPath.Replace("\"c, IO.Path.DirectorySeparatorChar)))
-    End Function
-
-    ''' <summary>
     ''' Checks what a query needs from the report's settings: a database type, the database file
     ''' (when the file is not chosen at run time), a table, the key date-time field when a date query,
     ''' a date-time chart or aggregation uses it, and the data field names. Returns True on the first
