@@ -101,10 +101,10 @@ Partial Public Class DrawUtil
             Select Case Me.Alignment
                 Case LabelAlignEnum.Center
                     tmpLeft = tmpRect.Left + (tmpRect.Width - tmpWidth) / 2
-                    tmpStringFormat.Alignment = StringAlignment.Center
+                    tmpStringFormat.Alignment = System.Drawing.StringAlignment.Center
                 Case LabelAlignEnum.Right
                     tmpLeft = tmpRect.Right - tmpWidth
-                    tmpStringFormat.Alignment = StringAlignment.Far
+                    tmpStringFormat.Alignment = System.Drawing.StringAlignment.Far
                 Case Else
                     tmpLeft = tmpRect.Left
             End Select

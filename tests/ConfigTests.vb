@@ -1,0 +1,69 @@
+Public Class ConfigTests
+
+    ' An empty DBReport.rpl of the template's two tables, open as the editor's settings file, and the editor's main window.
+    Private Function OpenNewRpl() As String
+        Dim tmpPath As String = Path.GetTempFileName()
+        Dim tmpConn = DBReportConfig.OleDBDNetUtil.OpenMDBOleDbConnection(tmpPath, "", "")
+        DBReportConfig.OleDBDNetUtil.OpenMDBOleDbDataTable(tmpConn, "TEXT", "CREATE TABLE [Groups] ([Seq] INT, [GroupName] TEXT, [GroupDsc] TEXT)", Nothing, Nothing)
+        DBReportConfig.OleDBDNetUtil.OpenMDBOleDbDataTable(tmpConn, "TEXT", "CREATE TABLE [Report] ([Seq] INT, [GroupName] TEXT, [ReportName] TEXT, [IsDisabled] BIT, [ReportDsc] TEXT, [ReportType] TEXT, [ReportSetting] TEXT)", Nothing, Nothing)
+        File.WriteAllText(tmpPath & ".set", "[DataBaseType]" & vbCrLf & "DBType1=ACCESS" & vbCrLf)
+        DBReportConfig.DBReportGlobal.gDBReportSystemSetingsFilePath = tmpPath & ".set"
+        DBReportConfig.MLDNetUtil.MLInit("DBReportConfig", tmpPath & ".set", "DBReportMLText", "DBReportMLMsgBox")
+        DBReportConfig.MLDNetUtil.DisableMsgBox = DBReportConfig.MLDNetUtil.clsDisableMsgBox.Yes
+        Call New DBReportConfig.DBReportSettingUtil().ReadDBReportSetSetting()
+        DBReportConfig.DBReportConfigMain.NewDBReportConfingForms()
+        DBReportConfig.DBReportRuntimeGlobal.gDBReportConfig = New DBReportConfig.DBReportConfigClassUtil.DBReportConfig
+        DBReportConfig.DBReportRuntimeGlobal.gDBReportConfig.Conn = tmpConn
+        Return tmpPath
+    End Function
+
+    Private Function NewReport(ByVal tmpName As String, ByVal tmpType As String) As DBReportConfig.DBReportConfigClassUtil.DBReportConfigReportInfo
+        Dim tmpReport As New DBReportConfig.DBReportConfigClassUtil.DBReportConfigReportInfo
+        tmpReport.Name = tmpName
+        tmpReport.ReportName = tmpName
+        tmpReport.ReportDsc = tmpName & " report"
+        tmpReport.ReportType = tmpType
+        tmpReport.DBReportConfigGcf.ChartType = "DateTimeChart"
+        Return tmpReport
+    End Function
+
+    <Fact>
+    Public Sub GroupsAndReportsSavedToTheRplAreReadBack()
+        Dim tmpPath As String = OpenNewRpl()
+        Dim tmpGroup As New DBReportConfig.DBReportConfigClassUtil.DBReportGroup
+        tmpGroup.GroupName = "G1"
+        tmpGroup.GroupDsc = "First group"
+        tmpGroup.aDBReport = {NewReport("R1", "TEXT"), NewReport("R2", "CHART")}
+        DBReportConfig.DBReportRuntimeGlobal.gDBReportConfig.aGroup = {tmpGroup}
+
+        Assert.True(New DBReportConfig.DBReportConfigUtil().SaveDBSetting2MDB())
+        DBReportConfig.DBReportConfigMain.OpenProj(tmpPath)
+        Call New DBReportConfig.DBReportConfigUtil().ReadDBReportAllGroupSetting()
+
+        With DBReportConfig.DBReportRuntimeGlobal.gDBReportConfig.aGroup(0)
+            Assert.Equal({"G1", "First group"}, {.GroupName, .GroupDsc})
+            Assert.Equal({"R1", "R2"}, {.aDBReport(0).Name, .aDBReport(1).Name})
+            Assert.Equal({"TEXT", "CHART"}, {.aDBReport(0).ReportType, .aDBReport(1).ReportType})
+            Assert.Equal("R2 report", .aDBReport(1).ReportDsc)
+            Assert.Equal("DateTimeChart", .aDBReport(1).DBReportConfigGcf.ChartType)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub AGroupNeedsANameNoOtherGroupHas()
+        OpenNewRpl()
+        Dim tmpGroup As New DBReportConfig.DBReportConfigClassUtil.DBReportGroup
+        tmpGroup.GroupName = "G1"
+        DBReportConfig.DBReportRuntimeGlobal.gDBReportConfig.aGroup = {tmpGroup}
+
+        With DBReportConfig.DBReportConfigGlobal.gfrmConfigAddNew
+            .LoadFormObj("Group", " ")
+            Assert.False(.CheckFormObj())
+            .txtName.Text = "g1"
+            Assert.False(.CheckFormObj())
+            .txtName.Text = "G2"
+            Assert.True(.CheckFormObj())
+        End With
+    End Sub
+
+End Class
