@@ -66,4 +66,21 @@ Public Class ConfigTests
         End With
     End Sub
 
+    <Fact>
+    Public Sub TheWorkstationsOfAProjectAreItsCfgFolders()
+        Dim tmpRoot As String = Path.Combine(Path.GetTempPath(), "cfg" & Guid.NewGuid().ToString("N"))
+        Dim tmpCurDir As String = Directory.GetCurrentDirectory()
+        Directory.CreateDirectory(Path.Combine(tmpRoot, "Project/P1/cfg/W1"))
+        Directory.CreateDirectory(Path.Combine(tmpRoot, "bin"))
+        Directory.SetCurrentDirectory(Path.Combine(tmpRoot, "bin"))
+        Try
+            Using tmpForm As New DBReportConfig.frmConfigSelectWksName
+                tmpForm.LoadFormObj("P1")
+                Assert.Equal("W1", tmpForm.lblWksName.Text)
+            End Using
+        Finally
+            Directory.SetCurrentDirectory(tmpCurDir)
+        End Try
+    End Sub
+
 End Class
