@@ -67,6 +67,14 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
+    Public Sub AClosedProjectHasNothingLeftToSave()
+        OpenNewRpl()
+        DBReportConfig.DBReportConfigGlobal.gfrmDBReportConfigMain.mnuFileSave.Enabled = True
+        Call New DBReportConfig.DBReportConfigUtil().CloseProject()
+        Assert.False(DBReportConfig.DBReportConfigGlobal.gfrmDBReportConfigMain.mnuFileSave.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub TheWorkstationsOfAProjectAreItsCfgFolders()
         Dim tmpRoot As String = Path.Combine(Path.GetTempPath(), "cfg" & Guid.NewGuid().ToString("N"))
         Dim tmpCurDir As String = Directory.GetCurrentDirectory()

@@ -2494,6 +2494,7 @@ Public Class DBReportConfigUtil
             Next
             DBReportGlobal.gIsModified = False
             .mnuFileClose.Enabled = False
+            .mnuFileSave.Enabled = False
         End With
 
     End Sub
