@@ -5,7 +5,9 @@ Public Class VBDNetUtil
     ''' <summary>
     ''' Handle of the top-level window with this class name and caption (either may be Nothing), or 0.
     ''' </summary>
-    Public Declare Function FindWindow Lib "user32" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
+    <Runtime.InteropServices.DllImport("user32")>
+    Public Shared Function FindWindow(ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
+    End Function
 
     ''' <summary>
     ''' Ends this process when another copy of the same program is already running.

@@ -19,7 +19,7 @@
     End Sub
 
     ''' <summary>
-    ''' Reads the subfolders of ..\Project\&lt;tmpProjName&gt;\CFG, each shown with the single image
+    ''' Reads the subfolders of ..\Project\&lt;tmpProjName&gt;\cfg, each shown with the single image
     ''' 0.
     ''' </summary>
     Public Sub LoadFormObj(ByVal tmpProjName As String)
@@ -27,7 +27,7 @@
         lvWksList.Items.Clear()
 
         mWksName = Space(0)
-        Dim strWksDir As String = Dir("..\Project\" & tmpProjName & "\CFG\*.", FileAttribute.Directory)
+        Dim strWksDir As String = Dir("..\Project\" & tmpProjName & "\cfg\*.", FileAttribute.Directory)
         Do While Len(strWksDir) <> 0
             If (strWksDir <> ".") And (strWksDir <> "..") Then
                 Dim preCustomListItem As ListViewItem

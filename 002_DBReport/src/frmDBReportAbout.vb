@@ -34,7 +34,7 @@ Public Class frmDBReportAbout
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' Only hides, so the caller can show the same instance again.
-        Me.Hide()
+        ' Close ends the modal dialog without disposing it, so the caller can show the same instance again.
+        Me.Close()
     End Sub
 End Class
