@@ -104,7 +104,7 @@ Public Class StartupTests
     <Fact>
     Public Sub EachBadCommandLineShowsItsMessageInsteadOfTheMainWindow()
         For Each tmpCase In {"P1 W1 G1 R1 /XYZ|msgBadCommandLineArg", "P1 W1 G1 R1:F|msgFixReportName", "P1 W9|msgCommandLineArgWksNameError",
-                             "P1 W2|msgSettingFileNotExist", "P1 W1 G9|msgGroupNameNotExist", "P1 W1 G1 R1 /LABLINK|msgNotRunLabLINK"}
+                             "P1 W2|msgSettingFileNotExist", "P1 W1 G9|msgGroupNameNotExist", "P1 W1 G1 /LABLINK|msgNotRunLabLINK"}
             Using tmpChild As Diagnostics.Process = StartViewer(Split(tmpCase, "|")(0))
                 Try
                     Assert.True(WaitFor(Function() Output().Contains("MLMsgBox") Or Output().Contains("frmRuntimeMain:LoadFormObj"), 10), tmpCase)

@@ -325,6 +325,8 @@ Public Module DBReportRuntimeMain
       tmpStrMsgStr = "msgBadCatCommandLineArg"
     Else
       iFirstFancyArg = 5
+      ' A switch in the report's place (index 4) is checked here too, as it was not taken as the report name.
+      If tmpCommandLineArgs.Length >= 5 AndAlso Left(tmpCommandLineArgs(4), 1) = "/" Then iFirstFancyArg = 4
       tmpStrMsgStr = "msgBadCommandLineArg"
     End If
     ' Every argument from iFirstFancyArg on must be the one accepted switch, and anything else
