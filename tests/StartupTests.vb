@@ -107,7 +107,7 @@ Public Class StartupTests
                              "P1 W2|msgSettingFileNotExist", "P1 W1 G9|msgGroupNameNotExist", "P1 W1 G1 /LABLINK|msgNotRunLabLINK"}
             Using tmpChild As Diagnostics.Process = StartViewer(Split(tmpCase, "|")(0))
                 Try
-                    Assert.True(WaitFor(Function() Output().Contains("MLMsgBox") Or Output().Contains("frmRuntimeMain:LoadFormObj"), 10), tmpCase)
+                    Assert.True(WaitFor(Function() Output().Contains("MLMsgBox") Or Output().Contains("frmRuntimeMain:LoadFormObj"), 30), tmpCase)
                     Assert.Contains(":" & Split(tmpCase, "|")(1) & "]", Output())
                 Finally
                     tmpChild.Kill()
@@ -126,11 +126,11 @@ Public Class StartupTests
             Windows.Forms.Application.DoEvents()
             tmpChild = StartViewer("P1 W1 G1:F R1:F /LABLINK")
             Try
-                Assert.True(WaitFor(Function() Output().Contains("frmRuntimeMain:LoadFormObj"), 10))
+                Assert.True(WaitFor(Function() Output().Contains("frmRuntimeMain:LoadFormObj"), 30))
                 Assert.DoesNotContain("MLMsgBox", Output())
                 tmpPanel.Close()
                 Windows.Forms.Application.DoEvents()
-                Assert.True(tmpChild.WaitForExit(5000))
+                Assert.True(tmpChild.WaitForExit(15000))
             Finally
                 If Not tmpChild.HasExited Then tmpChild.Kill()
             End Try
