@@ -3053,22 +3053,25 @@ Public Class DBReportConfigUtil
                     tmpDBReportConfigTcf = .DBReportConfigTcf
                     intL = tmpDBReportConfigTcf.aColumn.Length
 
-                    ' Removing the last element only shrinks the array. Otherwise later columns
-                    ' move down one slot before the last slot is dropped. Deleting the only column
-                    ' leaves a zero-length array.
+                    ' Removing the last element only shrinks the arrays. Otherwise later columns,
+                    ' with the regression and blank-fill entries beside them, move down one slot
+                    ' before the last slot is dropped. Deleting the only column leaves zero-length
+                    ' arrays.
                     If intIndex = intL - 1 Then
                         ReDim Preserve tmpDBReportConfigTcf.aColumn(intIndex - 1)
                     Else
-                        intJ = 0
                         For intI = intIndex + 1 To intL - 1
                             tmpDBReportConfigTcf.aColumn(intI - 1) = tmpDBReportConfigTcf.aColumn(intI)
+                            tmpDBReportConfigTcf.RegressionDef.aColumnRegressDef(intI - 1) = tmpDBReportConfigTcf.RegressionDef.aColumnRegressDef(intI)
+                            tmpDBReportConfigTcf.ReplaceBlankDef.aColumnReplaceBlankDef(intI - 1) = tmpDBReportConfigTcf.ReplaceBlankDef.aColumnReplaceBlankDef(intI)
                             ''update Field Index
-                            tmpDBReportConfigTcf.aColumn(intI - 1).FieldIndex = intJ
-                            intJ = intJ + 1
+                            tmpDBReportConfigTcf.aColumn(intI - 1).FieldIndex = intI - 1
                         Next
                         ReDim Preserve tmpDBReportConfigTcf.aColumn(intL - 2)
 
                     End If
+                    ReDim Preserve tmpDBReportConfigTcf.RegressionDef.aColumnRegressDef(intL - 2)
+                    ReDim Preserve tmpDBReportConfigTcf.ReplaceBlankDef.aColumnReplaceBlankDef(intL - 2)
 
                 End With
             End With
@@ -3147,16 +3150,18 @@ Public Class DBReportConfigUtil
                     tmpDBReportConfigGcf = .DBReportConfigGcf
                     intL = tmpDBReportConfigGcf.aDataSeriesDef.Length
 
-                    ' Same shifting as for text columns. Deleting the only series leaves a
-                    ' zero-length array.
+                    ' Same shifting as for text columns, with the regression entries beside the
+                    ' series. Deleting the only series leaves zero-length arrays.
                     If intIndex = intL - 1 Then
                         ReDim Preserve tmpDBReportConfigGcf.aDataSeriesDef(intIndex - 1)
                     Else
                         For intI = intIndex + 1 To intL - 1
                             tmpDBReportConfigGcf.aDataSeriesDef(intI - 1) = tmpDBReportConfigGcf.aDataSeriesDef(intI)
+                            tmpDBReportConfigGcf.RegressionDef.aColumnRegressDef(intI - 1) = tmpDBReportConfigGcf.RegressionDef.aColumnRegressDef(intI)
                         Next
                         ReDim Preserve tmpDBReportConfigGcf.aDataSeriesDef(intL - 2)
                     End If
+                    ReDim Preserve tmpDBReportConfigGcf.RegressionDef.aColumnRegressDef(intL - 2)
 
                 End With
             End With

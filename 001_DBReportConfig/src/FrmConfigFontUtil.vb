@@ -10,8 +10,9 @@ Partial Public Class frmConfigFontUtil
     Public Sub LoadFormObj(ByVal tmpDBReportConfigTextAttr As DBReportConfigClassUtil.DBReportConfigTextAttr)
         Dim msText As String
 
+        mIsOK = False
         mDBReportConfigTextAttr.Font = tmpDBReportConfigTextAttr.Font
-        mDBReportConfigTextAttr.Brush = tmpDBReportConfigTextAttr.Brush
+        mDBReportConfigTextAttr.Brush = New SolidBrush(tmpDBReportConfigTextAttr.Brush.Color)
         mDBReportConfigTextAttr.Alignment = tmpDBReportConfigTextAttr.Alignment
 
         With Me

@@ -83,9 +83,8 @@ Partial Public Class frmConfigGcf
                 Else
                     .bLine = False
                 End If
-                ' Option Strict Off converts this text to a number implicitly, so non-numeric text
-                ' throws.
-                .LinePen.Width = tmpDataSeries.SubItems.Item(3).Text
+                ' A series drawn without a line has an empty width column, which Val reads as 0.
+                .LinePen.Width = Val(tmpDataSeries.SubItems.Item(3).Text)
                 .LinePen.Color = m_DBReportConfigClassUtil.GetFontColor(tmpDataSeries.SubItems.Item(4).Text)
                 .Symbol.ShapeID = tmpDataSeries.SubItems.Item(5).Text
                 .Symbol.Size = tmpDataSeries.SubItems.Item(6).Text

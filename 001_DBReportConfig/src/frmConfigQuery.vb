@@ -39,11 +39,10 @@ Public Class frmConfigQuery
         Dim tmpQueryTextVariableDef As QueryTextVariableDef
 
         mIsOK = False
-        '將各物件設成初值
-        LoadBlankFormObj()
-
         mGroupIndex = tmpGroupIndex
         mReportIndex = tmpReportIndex
+        '將各物件設成初值
+        LoadBlankFormObj()
 
         ' -1 matches no combo index, so the next style change always counts as new.
         mSelectedFromToIndex = -1
@@ -568,10 +567,10 @@ Public Class frmConfigQuery
                     End Select
                     .DataLength = Me.txtDataLength1.Text
                     tmpInitValueTmp = Me.cmbDeafultValue1.Text
-                    ' Only this exact literal maps back to the stored token {NewValue}. Any other
-                    ' text, including other displayed forms of the macro, is saved as typed.
+                    ' The macro as the list shows it maps back to the stored token {NewValue}. Any
+                    ' other text is saved as typed.
                     Select Case (tmpInitValueTmp)
-                        Case "{最新值}"
+                        Case "{最新值}", MLDNetUtil.MLText("strMarcoNewValue", False)
                             .InitValueOrMarco = "{NewValue}"
                         Case Else
                             .InitValueOrMarco = Me.cmbDeafultValue1.Text
@@ -620,7 +619,7 @@ Public Class frmConfigQuery
 
                     tmpInitValueTmp = Me.cmbDeafultValue2.Text
                     Select Case (tmpInitValueTmp)
-                        Case "{最新值}"
+                        Case "{最新值}", MLDNetUtil.MLText("strMarcoNewValue", False)
                             .InitValueOrMarco = "{NewValue}"
                         Case Else
                             .InitValueOrMarco = Me.cmbDeafultValue2.Text
@@ -665,7 +664,7 @@ Public Class frmConfigQuery
 
                     tmpInitValueTmp = Me.cmbDeafultValue3.Text
                     Select Case (tmpInitValueTmp)
-                        Case "{最新值}"
+                        Case "{最新值}", MLDNetUtil.MLText("strMarcoNewValue", False)
                             .InitValueOrMarco = "{NewValue}"
                         Case Else
                             .InitValueOrMarco = Me.cmbDeafultValue3.Text

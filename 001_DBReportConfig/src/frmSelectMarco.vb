@@ -56,6 +56,7 @@ Public Class frmSelectMarco
         mCTRL = Me.cmbMarco
         mCTRL.Items.Clear()
         ' 將宣告之標題巨集置入
+        mCTRL.Items.Add(Space(0))
         mCTRL.Items.Add(MLText("strMacroQueryDsc", False))
         mCTRL.Items.Add(MLText("strMacroQueryFieldDataDsc", False))
         mCTRL.Items.Add(MLText("strMacroQueryTextDsc", False))
