@@ -365,6 +365,7 @@ Partial Public Class frmRuntimeMain
     ''' than one toolbar is visible, the later block overwrites dbDataSource and ConnectString.
     ''' </summary>
     Sub RefreshDatabaseInfo()
+        Dim tmpConnectString As String = gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataSource.ConnectString
         If ToolStripAccess.Visible = True Then
             ' For an Access file, the same path serves as both the file path and the data source.
             gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataBaseInfo.dbFilePath = Trim(txtDBFilePath.Text)
@@ -388,6 +389,12 @@ Partial Public Class frmRuntimeMain
             gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataBaseInfo.dbPassword = Trim(txtOraclePassword.Text)
             gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataSource.ConnectString =
                 gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataBaseInfo.mkConnectionString()
+        End If
+
+        ' A changed connection string, or a connection that could not be made, gives the next query
+        ' a new connection.
+        If IsNothing(gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn) Or gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).DataSource.ConnectString <> tmpConnectString Then
+            gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).RawDataConn = New OleDbConnection
         End If
     End Sub
 
