@@ -6,11 +6,6 @@ Public Class frmConfigUserDefineTick
     Public mIsOK As Boolean
     Dim mFocusObj As Object
     Dim mHelpID As Object = "23"
-
-    Public Sub New()
-        InitializeComponent()
-    End Sub
-
     ''' <summary>
     ''' Clearing mIsOK lets one instance be reused without reporting an earlier OK.
     ''' </summary>
