@@ -192,14 +192,14 @@ Partial Public Class frmConfigFontUtil
         End If
 
         mIsOK = True
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnCancel_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
         ' The form is hidden, not closed, so the caller can still read mIsOK and
         ' mDBReportConfigTextAttr.
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmConfigFontUtil_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked

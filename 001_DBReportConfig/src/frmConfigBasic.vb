@@ -165,7 +165,7 @@ Public Class frmConfigBasic
         If CheckFormObj() Then
             SaveFormObj()
             mIsOK = True
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
         Else
@@ -174,7 +174,7 @@ Public Class frmConfigBasic
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmConfigBasic_HelpButtonClicked(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.HelpButtonClicked

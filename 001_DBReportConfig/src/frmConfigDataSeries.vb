@@ -382,7 +382,7 @@ Public Class frmConfigDataSeries
         If CheckFormObj() Then
             SaveFormObj()
             mIsOK = True
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
         Else
@@ -391,7 +391,7 @@ Public Class frmConfigDataSeries
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmConfigDataSeries_HelpButtonClicked(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.HelpButtonClicked

@@ -454,7 +454,7 @@
         If CheckFormObj() Then
             SaveFormObj()
             mIsOK = True
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
         Else
@@ -469,7 +469,7 @@
     ''' Hiding without saving leaves mIsOK False, as LoadFormObj set it.
     ''' </summary>
     Private Sub btnCanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCanel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     ''' <summary>

@@ -275,9 +275,9 @@ CheckEndStage:
         If CheckFormObj() = True Then
             SaveFormObj()
             mIsOK = True
-            ' Hide rather than Close keeps the form and mIsOK readable by the caller. On failure
-            ' the dialog stays open for correction.
-            Me.Hide()
+            ' Ending the dialog through DialogResult, not Close, keeps the form and mIsOK readable
+            ' by the caller. On failure the dialog stays open for correction.
+            Me.DialogResult = DialogResult.OK
         Else
             Exit Sub
         End If
@@ -286,7 +286,7 @@ CheckEndStage:
 
     Private Sub btnCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCancel.Click
 
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
 
     End Sub
 

@@ -320,15 +320,16 @@ Partial Public Class frmConfigGcf
 	End Sub
 	
 	''' <summary>
-	''' Nothing is saved unless CheckFormObj passes. Hide keeps the form instance so the caller can
-	''' read mIsOK. The modified flag and Save menu are set only on OK.
+	''' Nothing is saved unless CheckFormObj passes. Ending the dialog through DialogResult keeps
+	''' the form instance so the caller can read mIsOK. The modified flag and Save menu are set
+	''' only on OK.
 	''' </summary>
 	Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If CheckFormObj() = True Then
             SaveFormObj()
             mIsOK = True
 
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
 
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
@@ -344,7 +345,7 @@ Partial Public Class frmConfigGcf
 	Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
 
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
 	End Sub
 
     ''' <summary>

@@ -322,7 +322,7 @@ Public Class frmConfigGcf_XY
         If CheckFormObj() Then
             SaveFormObj()
             mIsOK = True
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
         Else
@@ -331,7 +331,7 @@ Public Class frmConfigGcf_XY
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmConfigGcf_XY_HelpButtonClicked(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.HelpButtonClicked

@@ -302,7 +302,7 @@ Public Class frmConfigQuery
             SaveFormObj()
             ' The form is hidden rather than closed so the caller can still read mIsOK. The global
             ' modified flag and the Save menu item are updated only after a successful save.
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
             DBReportGlobal.gIsModified = True
             DBReportConfigGlobal.gfrmDBReportConfigMain.mnuFileSave.Enabled = True
         Else

@@ -129,7 +129,7 @@ L0:
 		If CheckFormObj = True Then
 			mIsOK = True
 			' Hidden rather than closed, so mIsOK and the fields stay readable.
-			Me.Hide()
+			Me.DialogResult = DialogResult.OK
 			gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
         Else
@@ -139,7 +139,7 @@ L0:
 		End If
 	End Sub
 	Private Sub btnCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCancel.Click
-		Me.Hide()
+		Me.DialogResult = DialogResult.Cancel
 	End Sub
 
 	Private Sub chkIsKeyinValue_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkIsKeyinValue.Click

@@ -52,8 +52,9 @@ Public Class frmConfigUserDefineTick
         If CheckFormObj() = True Then
             SaveFormObj()
             mIsOK = True
-            ' Hide rather than Close keeps the form and its boxes readable by the caller.
-            Me.Hide()
+            ' Ending the dialog through DialogResult, not Close, keeps the form and its boxes
+            ' readable by the caller.
+            Me.DialogResult = DialogResult.OK
         Else
             If mFocusObj IsNot Nothing Then
                 mFocusObj.Focus()
@@ -63,7 +64,7 @@ Public Class frmConfigUserDefineTick
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmConfigUserDefineTick_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked

@@ -725,7 +725,7 @@ Public Class frmEditTcfColumn
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' The form is hidden, not closed, so the caller can still read mIsOK, which stays False
         ' from loading.
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -735,7 +735,7 @@ Public Class frmEditTcfColumn
         If CheckFormObj() Then
             mIsOK = True
             SaveFormObj()
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
         Else

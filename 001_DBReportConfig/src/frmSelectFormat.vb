@@ -147,7 +147,7 @@ Public Class frmSelectFormat
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
     Public Sub mklblDateTimeFormat()
         Dim mtmpListItem As New ListViewItem
@@ -224,7 +224,7 @@ Public Class frmSelectFormat
         ' The form is hidden, not closed, so the caller can still read mDateTimeString and mIsOK.
         mDateTimeString = lblFormatCode.Text
         mIsOK = True
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
 
     End Sub
 

@@ -18,7 +18,7 @@ Public Class frmSelectMarco
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mString = Space(0)
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
     
     Sub LoadFormObj(Optional ByVal tmpMarcoName As String = "")
@@ -93,7 +93,7 @@ Public Class frmSelectMarco
                 mMarcoName = "REPORTTIME"
         End Select
         ' The form is hidden, not closed, so the caller can still read the public fields.
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub frmSelectMarco_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.HelpButtonClicked
