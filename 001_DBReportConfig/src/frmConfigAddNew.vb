@@ -103,7 +103,7 @@ Public Class frmConfigAddNew
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -112,7 +112,7 @@ Public Class frmConfigAddNew
             ' afterwards.
             mName = Trim(txtName.Text)
             mIsOK = True
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
             ' gIsModified and the Save menu change only after validation passes. Cancel leaves
             ' both as they were.
             gIsModified = True

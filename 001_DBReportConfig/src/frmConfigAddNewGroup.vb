@@ -52,7 +52,7 @@ Public Class frmConfigAddNewGroup
             ' This writes into the shared configuration before the form hides. Cancel leaves the
             ' group unchanged.
             SaveFormObj()
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
 
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
@@ -60,7 +60,7 @@ Public Class frmConfigAddNewGroup
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Public Sub SaveFormObj()

@@ -103,8 +103,9 @@ Imports VB = Microsoft.VisualBasic
             mIsOK = True
             'save the editted info in case
             SaveFormObj()
-            ' Hide rather than Close keeps the form and its fields alive after the dialog returns.
-            Me.Hide()
+            ' Ending the dialog through DialogResult, not Close, keeps the form and its fields alive
+            ' after the dialog returns.
+            Me.DialogResult = DialogResult.OK
             'update IsModified
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
@@ -119,7 +120,7 @@ Imports VB = Microsoft.VisualBasic
     End Sub
 
     Private Sub btnCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Public Sub SaveFormObj()
