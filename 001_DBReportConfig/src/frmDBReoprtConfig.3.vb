@@ -464,8 +464,10 @@ Partial Public Class frmDBReoprtConfig
                     Select Case UCase(.aDBReport(NewReportIndex).ReportType)
                         Case "TEXT"
                             Call mDBReportConfigUtil.EditTextReportSettings(tmpGroupIndex, NewReportIndex, 0)
+                            Call mDBReportConfigUtil.mktvTextDataColumns(mTVNodeNewTextColumnList, tmpGroupName, tmpReportName, .aDBReport(NewReportIndex).DBReportConfigTcf)
                         Case "CHART"
                             Call mDBReportConfigUtil.EditChartReportSettings(tmpGroupIndex, NewReportIndex, GcfType, 0)
+                            Call mDBReportConfigUtil.mktvChartDataSeries(mTVNodeNewTextColumnList, tmpGroupName, tmpReportName, .aDBReport(NewReportIndex).DBReportConfigGcf)
                     End Select
                 End If
             End If
