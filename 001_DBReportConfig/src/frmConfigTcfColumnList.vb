@@ -306,7 +306,7 @@ Public Class frmConfigTcfColumnList
     Private Sub btnAddColumn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddColumn.Click
         Dim tmpItem As ListViewItem
         With gfrmEditTcfColumn
-            .LoadFormObj(mGroupIndex, mReportIndex, True, True, chkEnableAggregation.Checked, chkEnableAggregation.Checked, -1, False, Nothing, True, lstColumns)
+            .LoadFormObj(mGroupIndex, mReportIndex, True, True, chkEnableAggregation.Checked, False, -1, False, Nothing, True, lstColumns)
             .ShowDialog()
             If Not .mIsOK Then Exit Sub
         End With

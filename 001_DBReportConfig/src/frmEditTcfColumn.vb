@@ -67,6 +67,10 @@ Public Class frmEditTcfColumn
         cmbFieldType.SelectedIndex = 1
         txtFieldWidth.Text = 12
         txtFormatStyle.Text = "###.#0"
+        chkSum.Checked = False
+        chkAvg.Checked = False
+        chkMin.Checked = False
+        chkMax.Checked = False
         btnSelectFormat.Enabled = False
         Label7.Enabled = False
         txtFormatStyle.Enabled = False
