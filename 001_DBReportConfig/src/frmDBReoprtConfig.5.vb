@@ -227,7 +227,7 @@ Partial Public Class frmDBReoprtConfig
                 mnuReportPopReportRename.Visible = False
             ' TCF and COLUMNSETTINGS nodes show only text settings. The two list and column
             ' kinds are adjusted below.
-            Case ("COLUMNLIST", "TCF", "COLUMN", "COLUMNSETTINGS")
+            Case "COLUMNLIST", "TCF", "COLUMN", "COLUMNSETTINGS"
                 mnuReportPopAddNewGroup.Visible = False
                 mnuReportPopCopyReport.Visible = False
                 mnuReportPopPasteReport.Visible = False
@@ -270,7 +270,7 @@ Partial Public Class frmDBReoprtConfig
                         mnuDataColumnModify.Text = MLDNetUtil.MLText("strcmnuModifyDataColumn", False) + "(" + strDataColumnID + ")..."
                     End If
                 End If
-            Case ("GCF", "DATASERIES", "DATASERIESLIST")
+            Case "GCF", "DATASERIES", "DATASERIESLIST"
                 mnuReportPopAddNewGroup.Visible = False
                 mnuReportPopCopyReport.Visible = False
                 mnuReportPopPasteReport.Visible = False
