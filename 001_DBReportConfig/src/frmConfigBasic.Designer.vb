@@ -286,6 +286,7 @@ Partial Class frmConfigBasic
         Me.chkEnableOpenFileDialog.AutoSize = True
         Me.chkEnableOpenFileDialog.Location = New System.Drawing.Point(10, 20)
         Me.chkEnableOpenFileDialog.Name = "chkEnableOpenFileDialog"
+        Me.chkEnableOpenFileDialog.Size = New System.Drawing.Size(430, 17)
         Me.chkEnableOpenFileDialog.TabIndex = 0
         Me.chkEnableOpenFileDialog.Text = "Let the user choose the database file when the report runs"
         Me.chkEnableOpenFileDialog.UseVisualStyleBackColor = True
@@ -368,6 +369,7 @@ Partial Class frmConfigBasic
         Me.chkIsTaiwanYear.AutoSize = True
         Me.chkIsTaiwanYear.Location = New System.Drawing.Point(10, 54)
         Me.chkIsTaiwanYear.Name = "chkIsTaiwanYear"
+        Me.chkIsTaiwanYear.Size = New System.Drawing.Size(101, 17)
         Me.chkIsTaiwanYear.TabIndex = 2
         Me.chkIsTaiwanYear.Text = "Taiwan year"
         Me.chkIsTaiwanYear.UseVisualStyleBackColor = True
@@ -395,6 +397,7 @@ Partial Class frmConfigBasic
         Me.rdoPortrait.AutoSize = True
         Me.rdoPortrait.Location = New System.Drawing.Point(10, 20)
         Me.rdoPortrait.Name = "rdoPortrait"
+        Me.rdoPortrait.Size = New System.Drawing.Size(80, 17)
         Me.rdoPortrait.TabIndex = 0
         Me.rdoPortrait.Text = "Portrait"
         Me.rdoPortrait.UseVisualStyleBackColor = True
@@ -402,8 +405,9 @@ Partial Class frmConfigBasic
         'rdoLandscape
         '
         Me.rdoLandscape.AutoSize = True
-        Me.rdoLandscape.Location = New System.Drawing.Point(110, 20)
+        Me.rdoLandscape.Location = New System.Drawing.Point(120, 20)
         Me.rdoLandscape.Name = "rdoLandscape"
+        Me.rdoLandscape.Size = New System.Drawing.Size(87, 17)
         Me.rdoLandscape.TabIndex = 1
         Me.rdoLandscape.Text = "Landscape"
         Me.rdoLandscape.UseVisualStyleBackColor = True

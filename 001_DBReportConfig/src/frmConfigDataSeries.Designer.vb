@@ -162,6 +162,7 @@ Partial Class frmConfigDataSeries
         Me.chkIsLine.AutoSize = True
         Me.chkIsLine.Location = New System.Drawing.Point(10, 21)
         Me.chkIsLine.Name = "chkIsLine"
+        Me.chkIsLine.Size = New System.Drawing.Size(87, 17)
         Me.chkIsLine.TabIndex = 0
         Me.chkIsLine.Text = "Draw line"
         Me.chkIsLine.UseVisualStyleBackColor = True
@@ -219,7 +220,7 @@ Partial Class frmConfigDataSeries
         Me.GroupBoxSymbol.Controls.Add(Me.btnBorderColor)
         Me.GroupBoxSymbol.Location = New System.Drawing.Point(8, 126)
         Me.GroupBoxSymbol.Name = "GroupBoxSymbol"
-        Me.GroupBoxSymbol.Size = New System.Drawing.Size(416, 124)
+        Me.GroupBoxSymbol.Size = New System.Drawing.Size(416, 152)
         Me.GroupBoxSymbol.TabIndex = 6
         Me.GroupBoxSymbol.Text = "Symbol"
         '
@@ -228,6 +229,7 @@ Partial Class frmConfigDataSeries
         Me.rdoSymbol0.AutoSize = True
         Me.rdoSymbol0.Location = New System.Drawing.Point(10, 19)
         Me.rdoSymbol0.Name = "rdoSymbol0"
+        Me.rdoSymbol0.Size = New System.Drawing.Size(52, 17)
         Me.rdoSymbol0.TabIndex = 0
         Me.rdoSymbol0.Text = "None"
         Me.rdoSymbol0.UseVisualStyleBackColor = True
@@ -235,8 +237,9 @@ Partial Class frmConfigDataSeries
         'rdoSymbol1
         '
         Me.rdoSymbol1.AutoSize = True
-        Me.rdoSymbol1.Location = New System.Drawing.Point(100, 19)
+        Me.rdoSymbol1.Location = New System.Drawing.Point(140, 19)
         Me.rdoSymbol1.Name = "rdoSymbol1"
+        Me.rdoSymbol1.Size = New System.Drawing.Size(66, 17)
         Me.rdoSymbol1.TabIndex = 1
         Me.rdoSymbol1.Text = "Circle"
         Me.rdoSymbol1.UseVisualStyleBackColor = True
@@ -244,8 +247,9 @@ Partial Class frmConfigDataSeries
         'rdoSymbol2
         '
         Me.rdoSymbol2.AutoSize = True
-        Me.rdoSymbol2.Location = New System.Drawing.Point(200, 19)
+        Me.rdoSymbol2.Location = New System.Drawing.Point(270, 19)
         Me.rdoSymbol2.Name = "rdoSymbol2"
+        Me.rdoSymbol2.Size = New System.Drawing.Size(66, 17)
         Me.rdoSymbol2.TabIndex = 2
         Me.rdoSymbol2.Text = "Square"
         Me.rdoSymbol2.UseVisualStyleBackColor = True
@@ -255,6 +259,7 @@ Partial Class frmConfigDataSeries
         Me.rdoSymbol3.AutoSize = True
         Me.rdoSymbol3.Location = New System.Drawing.Point(10, 41)
         Me.rdoSymbol3.Name = "rdoSymbol3"
+        Me.rdoSymbol3.Size = New System.Drawing.Size(80, 17)
         Me.rdoSymbol3.TabIndex = 3
         Me.rdoSymbol3.Text = "Triangle"
         Me.rdoSymbol3.UseVisualStyleBackColor = True
@@ -262,8 +267,9 @@ Partial Class frmConfigDataSeries
         'rdoSymbol4
         '
         Me.rdoSymbol4.AutoSize = True
-        Me.rdoSymbol4.Location = New System.Drawing.Point(100, 41)
+        Me.rdoSymbol4.Location = New System.Drawing.Point(140, 41)
         Me.rdoSymbol4.Name = "rdoSymbol4"
+        Me.rdoSymbol4.Size = New System.Drawing.Size(73, 17)
         Me.rdoSymbol4.TabIndex = 4
         Me.rdoSymbol4.Text = "Diamond"
         Me.rdoSymbol4.UseVisualStyleBackColor = True
@@ -271,8 +277,9 @@ Partial Class frmConfigDataSeries
         'rdoSymbol5
         '
         Me.rdoSymbol5.AutoSize = True
-        Me.rdoSymbol5.Location = New System.Drawing.Point(200, 41)
+        Me.rdoSymbol5.Location = New System.Drawing.Point(270, 41)
         Me.rdoSymbol5.Name = "rdoSymbol5"
+        Me.rdoSymbol5.Size = New System.Drawing.Size(136, 17)
         Me.rdoSymbol5.TabIndex = 5
         Me.rdoSymbol5.Text = "Circle and cross"
         Me.rdoSymbol5.UseVisualStyleBackColor = True
@@ -282,6 +289,7 @@ Partial Class frmConfigDataSeries
         Me.rdoSymbol6.AutoSize = True
         Me.rdoSymbol6.Location = New System.Drawing.Point(10, 63)
         Me.rdoSymbol6.Name = "rdoSymbol6"
+        Me.rdoSymbol6.Size = New System.Drawing.Size(136, 17)
         Me.rdoSymbol6.TabIndex = 6
         Me.rdoSymbol6.Text = "Square and cross"
         Me.rdoSymbol6.UseVisualStyleBackColor = True
@@ -289,8 +297,9 @@ Partial Class frmConfigDataSeries
         'rdoSymbol7
         '
         Me.rdoSymbol7.AutoSize = True
-        Me.rdoSymbol7.Location = New System.Drawing.Point(130, 63)
+        Me.rdoSymbol7.Location = New System.Drawing.Point(140, 63)
         Me.rdoSymbol7.Name = "rdoSymbol7"
+        Me.rdoSymbol7.Size = New System.Drawing.Size(73, 17)
         Me.rdoSymbol7.TabIndex = 7
         Me.rdoSymbol7.Text = "Hexagon"
         Me.rdoSymbol7.UseVisualStyleBackColor = True
@@ -298,8 +307,9 @@ Partial Class frmConfigDataSeries
         'rdoSymbol8
         '
         Me.rdoSymbol8.AutoSize = True
-        Me.rdoSymbol8.Location = New System.Drawing.Point(220, 63)
+        Me.rdoSymbol8.Location = New System.Drawing.Point(270, 63)
         Me.rdoSymbol8.Name = "rdoSymbol8"
+        Me.rdoSymbol8.Size = New System.Drawing.Size(59, 17)
         Me.rdoSymbol8.TabIndex = 8
         Me.rdoSymbol8.Text = "Cross"
         Me.rdoSymbol8.UseVisualStyleBackColor = True
@@ -307,14 +317,14 @@ Partial Class frmConfigDataSeries
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(320, 21)
+        Me.Label4.Location = New System.Drawing.Point(10, 97)
         Me.Label4.Name = "Label4"
         Me.Label4.TabIndex = 9
         Me.Label4.Text = "Size"
         '
         'txtSymbolSize
         '
-        Me.txtSymbolSize.Location = New System.Drawing.Point(356, 18)
+        Me.txtSymbolSize.Location = New System.Drawing.Point(60, 94)
         Me.txtSymbolSize.Name = "txtSymbolSize"
         Me.txtSymbolSize.Size = New System.Drawing.Size(50, 20)
         Me.txtSymbolSize.TabIndex = 10
@@ -322,8 +332,9 @@ Partial Class frmConfigDataSeries
         'chkFillColor
         '
         Me.chkFillColor.AutoSize = True
-        Me.chkFillColor.Location = New System.Drawing.Point(10, 94)
+        Me.chkFillColor.Location = New System.Drawing.Point(10, 124)
         Me.chkFillColor.Name = "chkFillColor"
+        Me.chkFillColor.Size = New System.Drawing.Size(52, 17)
         Me.chkFillColor.TabIndex = 11
         Me.chkFillColor.Text = "Fill"
         Me.chkFillColor.UseVisualStyleBackColor = True
@@ -331,14 +342,14 @@ Partial Class frmConfigDataSeries
         'lblFillColor
         '
         Me.lblFillColor.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblFillColor.Location = New System.Drawing.Point(70, 93)
+        Me.lblFillColor.Location = New System.Drawing.Point(70, 123)
         Me.lblFillColor.Name = "lblFillColor"
         Me.lblFillColor.Size = New System.Drawing.Size(40, 20)
         Me.lblFillColor.TabIndex = 12
         '
         'btnFillColor
         '
-        Me.btnFillColor.Location = New System.Drawing.Point(115, 91)
+        Me.btnFillColor.Location = New System.Drawing.Point(115, 121)
         Me.btnFillColor.Name = "btnFillColor"
         Me.btnFillColor.Size = New System.Drawing.Size(75, 23)
         Me.btnFillColor.TabIndex = 13
@@ -348,8 +359,9 @@ Partial Class frmConfigDataSeries
         'chkBorder
         '
         Me.chkBorder.AutoSize = True
-        Me.chkBorder.Location = New System.Drawing.Point(210, 94)
+        Me.chkBorder.Location = New System.Drawing.Point(210, 124)
         Me.chkBorder.Name = "chkBorder"
+        Me.chkBorder.Size = New System.Drawing.Size(66, 17)
         Me.chkBorder.TabIndex = 14
         Me.chkBorder.Text = "Border"
         Me.chkBorder.UseVisualStyleBackColor = True
@@ -357,14 +369,14 @@ Partial Class frmConfigDataSeries
         'lblSymbolBoderColor
         '
         Me.lblSymbolBoderColor.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblSymbolBoderColor.Location = New System.Drawing.Point(280, 93)
+        Me.lblSymbolBoderColor.Location = New System.Drawing.Point(280, 123)
         Me.lblSymbolBoderColor.Name = "lblSymbolBoderColor"
         Me.lblSymbolBoderColor.Size = New System.Drawing.Size(40, 20)
         Me.lblSymbolBoderColor.TabIndex = 15
         '
         'btnBorderColor
         '
-        Me.btnBorderColor.Location = New System.Drawing.Point(325, 91)
+        Me.btnBorderColor.Location = New System.Drawing.Point(325, 121)
         Me.btnBorderColor.Name = "btnBorderColor"
         Me.btnBorderColor.Size = New System.Drawing.Size(75, 23)
         Me.btnBorderColor.TabIndex = 16
@@ -380,7 +392,7 @@ Partial Class frmConfigDataSeries
         Me.GroupBoxDataLabel.Controls.Add(Me.Label5)
         Me.GroupBoxDataLabel.Controls.Add(Me.lblDataLabelFormat)
         Me.GroupBoxDataLabel.Controls.Add(Me.btnDataLabelFormat)
-        Me.GroupBoxDataLabel.Location = New System.Drawing.Point(8, 256)
+        Me.GroupBoxDataLabel.Location = New System.Drawing.Point(8, 284)
         Me.GroupBoxDataLabel.Name = "GroupBoxDataLabel"
         Me.GroupBoxDataLabel.Size = New System.Drawing.Size(416, 84)
         Me.GroupBoxDataLabel.TabIndex = 7
@@ -391,6 +403,7 @@ Partial Class frmConfigDataSeries
         Me.chkDataLabel.AutoSize = True
         Me.chkDataLabel.Location = New System.Drawing.Point(10, 22)
         Me.chkDataLabel.Name = "chkDataLabel"
+        Me.chkDataLabel.Size = New System.Drawing.Size(129, 17)
         Me.chkDataLabel.TabIndex = 0
         Me.chkDataLabel.Text = "Show data label"
         Me.chkDataLabel.UseVisualStyleBackColor = True
@@ -492,6 +505,7 @@ Partial Class frmConfigDataSeries
         Me.chkIgnoreNoData.AutoSize = True
         Me.chkIgnoreNoData.Location = New System.Drawing.Point(10, 52)
         Me.chkIgnoreNoData.Name = "chkIgnoreNoData"
+        Me.chkIgnoreNoData.Size = New System.Drawing.Size(122, 17)
         Me.chkIgnoreNoData.TabIndex = 2
         Me.chkIgnoreNoData.Text = "Ignore no data"
         Me.chkIgnoreNoData.UseVisualStyleBackColor = True
@@ -501,6 +515,7 @@ Partial Class frmConfigDataSeries
         Me.chkIgnoreNotAvailableData.AutoSize = True
         Me.chkIgnoreNotAvailableData.Location = New System.Drawing.Point(180, 52)
         Me.chkIgnoreNotAvailableData.Name = "chkIgnoreNotAvailableData"
+        Me.chkIgnoreNotAvailableData.Size = New System.Drawing.Size(199, 17)
         Me.chkIgnoreNotAvailableData.TabIndex = 3
         Me.chkIgnoreNotAvailableData.Text = "Ignore not-available data"
         Me.chkIgnoreNotAvailableData.UseVisualStyleBackColor = True
@@ -537,6 +552,7 @@ Partial Class frmConfigDataSeries
         Me.chkEnabledRegression.AutoSize = True
         Me.chkEnabledRegression.Location = New System.Drawing.Point(10, 20)
         Me.chkEnabledRegression.Name = "chkEnabledRegression"
+        Me.chkEnabledRegression.Size = New System.Drawing.Size(143, 17)
         Me.chkEnabledRegression.TabIndex = 0
         Me.chkEnabledRegression.Text = "Linear regression"
         Me.chkEnabledRegression.UseVisualStyleBackColor = True
@@ -546,6 +562,7 @@ Partial Class frmConfigDataSeries
         Me.chkRegressNoRecord.AutoSize = True
         Me.chkRegressNoRecord.Location = New System.Drawing.Point(30, 44)
         Me.chkRegressNoRecord.Name = "chkRegressNoRecord"
+        Me.chkRegressNoRecord.Size = New System.Drawing.Size(192, 17)
         Me.chkRegressNoRecord.TabIndex = 1
         Me.chkRegressNoRecord.Text = "Fill gaps with no record"
         Me.chkRegressNoRecord.UseVisualStyleBackColor = True
@@ -555,6 +572,7 @@ Partial Class frmConfigDataSeries
         Me.chkRegressNoData.AutoSize = True
         Me.chkRegressNoData.Location = New System.Drawing.Point(30, 64)
         Me.chkRegressNoData.Name = "chkRegressNoData"
+        Me.chkRegressNoData.Size = New System.Drawing.Size(178, 17)
         Me.chkRegressNoData.TabIndex = 2
         Me.chkRegressNoData.Text = "Fill gaps with no data"
         Me.chkRegressNoData.UseVisualStyleBackColor = True
@@ -564,6 +582,7 @@ Partial Class frmConfigDataSeries
         Me.chkRegressNotAvailableData.AutoSize = True
         Me.chkRegressNotAvailableData.Location = New System.Drawing.Point(30, 84)
         Me.chkRegressNotAvailableData.Name = "chkRegressNotAvailableData"
+        Me.chkRegressNotAvailableData.Size = New System.Drawing.Size(185, 17)
         Me.chkRegressNotAvailableData.TabIndex = 3
         Me.chkRegressNotAvailableData.Text = "Fill not-available data"
         Me.chkRegressNotAvailableData.UseVisualStyleBackColor = True

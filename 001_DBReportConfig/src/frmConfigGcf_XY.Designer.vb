@@ -247,6 +247,7 @@ Partial Class frmConfigGcf_XY
         Me.chkFillColor.AutoSize = True
         Me.chkFillColor.Location = New System.Drawing.Point(10, 52)
         Me.chkFillColor.Name = "chkFillColor"
+        Me.chkFillColor.Size = New System.Drawing.Size(52, 17)
         Me.chkFillColor.TabIndex = 4
         Me.chkFillColor.Text = "Fill"
         Me.chkFillColor.UseVisualStyleBackColor = True
@@ -273,6 +274,7 @@ Partial Class frmConfigGcf_XY
         Me.chkBorder.AutoSize = True
         Me.chkBorder.Location = New System.Drawing.Point(210, 52)
         Me.chkBorder.Name = "chkBorder"
+        Me.chkBorder.Size = New System.Drawing.Size(66, 17)
         Me.chkBorder.TabIndex = 7
         Me.chkBorder.Text = "Border"
         Me.chkBorder.UseVisualStyleBackColor = True
@@ -312,6 +314,7 @@ Partial Class frmConfigGcf_XY
         Me.chkIsLine.AutoSize = True
         Me.chkIsLine.Location = New System.Drawing.Point(10, 22)
         Me.chkIsLine.Name = "chkIsLine"
+        Me.chkIsLine.Size = New System.Drawing.Size(87, 17)
         Me.chkIsLine.TabIndex = 0
         Me.chkIsLine.Text = "Draw line"
         Me.chkIsLine.UseVisualStyleBackColor = True
@@ -368,6 +371,7 @@ Partial Class frmConfigGcf_XY
         Me.chkDataLabel.AutoSize = True
         Me.chkDataLabel.Location = New System.Drawing.Point(10, 22)
         Me.chkDataLabel.Name = "chkDataLabel"
+        Me.chkDataLabel.Size = New System.Drawing.Size(129, 17)
         Me.chkDataLabel.TabIndex = 0
         Me.chkDataLabel.Text = "Show data label"
         Me.chkDataLabel.UseVisualStyleBackColor = True
@@ -540,6 +544,7 @@ Partial Class frmConfigGcf_XY
         Me.rdoAxisYAutoScale.AutoSize = True
         Me.rdoAxisYAutoScale.Location = New System.Drawing.Point(10, 22)
         Me.rdoAxisYAutoScale.Name = "rdoAxisYAutoScale"
+        Me.rdoAxisYAutoScale.Size = New System.Drawing.Size(87, 17)
         Me.rdoAxisYAutoScale.TabIndex = 0
         Me.rdoAxisYAutoScale.Text = "Automatic"
         Me.rdoAxisYAutoScale.UseVisualStyleBackColor = True
@@ -549,6 +554,7 @@ Partial Class frmConfigGcf_XY
         Me.rdoAxisYUserDefine.AutoSize = True
         Me.rdoAxisYUserDefine.Location = New System.Drawing.Point(130, 22)
         Me.rdoAxisYUserDefine.Name = "rdoAxisYUserDefine"
+        Me.rdoAxisYUserDefine.Size = New System.Drawing.Size(108, 17)
         Me.rdoAxisYUserDefine.TabIndex = 1
         Me.rdoAxisYUserDefine.Text = "User defined"
         Me.rdoAxisYUserDefine.UseVisualStyleBackColor = True
@@ -580,6 +586,7 @@ Partial Class frmConfigGcf_XY
         Me.chkAxisYGridLine.AutoSize = True
         Me.chkAxisYGridLine.Location = New System.Drawing.Point(10, 22)
         Me.chkAxisYGridLine.Name = "chkAxisYGridLine"
+        Me.chkAxisYGridLine.Size = New System.Drawing.Size(52, 17)
         Me.chkAxisYGridLine.TabIndex = 0
         Me.chkAxisYGridLine.Text = "Show"
         Me.chkAxisYGridLine.UseVisualStyleBackColor = True
@@ -636,6 +643,7 @@ Partial Class frmConfigGcf_XY
         Me.chkAxisYTickLabel.AutoSize = True
         Me.chkAxisYTickLabel.Location = New System.Drawing.Point(10, 22)
         Me.chkAxisYTickLabel.Name = "chkAxisYTickLabel"
+        Me.chkAxisYTickLabel.Size = New System.Drawing.Size(52, 17)
         Me.chkAxisYTickLabel.TabIndex = 0
         Me.chkAxisYTickLabel.Text = "Show"
         Me.chkAxisYTickLabel.UseVisualStyleBackColor = True
@@ -808,6 +816,7 @@ Partial Class frmConfigGcf_XY
         Me.rdoAxisXAutoScale.AutoSize = True
         Me.rdoAxisXAutoScale.Location = New System.Drawing.Point(10, 22)
         Me.rdoAxisXAutoScale.Name = "rdoAxisXAutoScale"
+        Me.rdoAxisXAutoScale.Size = New System.Drawing.Size(87, 17)
         Me.rdoAxisXAutoScale.TabIndex = 0
         Me.rdoAxisXAutoScale.Text = "Automatic"
         Me.rdoAxisXAutoScale.UseVisualStyleBackColor = True
@@ -817,6 +826,7 @@ Partial Class frmConfigGcf_XY
         Me.rdoAxisXUserDefine.AutoSize = True
         Me.rdoAxisXUserDefine.Location = New System.Drawing.Point(130, 22)
         Me.rdoAxisXUserDefine.Name = "rdoAxisXUserDefine"
+        Me.rdoAxisXUserDefine.Size = New System.Drawing.Size(108, 17)
         Me.rdoAxisXUserDefine.TabIndex = 1
         Me.rdoAxisXUserDefine.Text = "User defined"
         Me.rdoAxisXUserDefine.UseVisualStyleBackColor = True
@@ -848,6 +858,7 @@ Partial Class frmConfigGcf_XY
         Me.chkAxisXGridLine.AutoSize = True
         Me.chkAxisXGridLine.Location = New System.Drawing.Point(10, 22)
         Me.chkAxisXGridLine.Name = "chkAxisXGridLine"
+        Me.chkAxisXGridLine.Size = New System.Drawing.Size(52, 17)
         Me.chkAxisXGridLine.TabIndex = 0
         Me.chkAxisXGridLine.Text = "Show"
         Me.chkAxisXGridLine.UseVisualStyleBackColor = True
@@ -904,6 +915,7 @@ Partial Class frmConfigGcf_XY
         Me.chkAxisXTickLabel.AutoSize = True
         Me.chkAxisXTickLabel.Location = New System.Drawing.Point(10, 22)
         Me.chkAxisXTickLabel.Name = "chkAxisXTickLabel"
+        Me.chkAxisXTickLabel.Size = New System.Drawing.Size(52, 17)
         Me.chkAxisXTickLabel.TabIndex = 0
         Me.chkAxisXTickLabel.Text = "Show"
         Me.chkAxisXTickLabel.UseVisualStyleBackColor = True

@@ -100,6 +100,7 @@ Partial Class frmConfigTcfColumnList
         Me.chkEnableAggregation.AutoSize = True
         Me.chkEnableAggregation.Location = New System.Drawing.Point(10, 12)
         Me.chkEnableAggregation.Name = "chkEnableAggregation"
+        Me.chkEnableAggregation.Size = New System.Drawing.Size(269, 17)
         Me.chkEnableAggregation.TabIndex = 0
         Me.chkEnableAggregation.Text = "Aggregate the data by time interval"
         Me.chkEnableAggregation.UseVisualStyleBackColor = True
@@ -144,6 +145,7 @@ Partial Class frmConfigTcfColumnList
         Me.chkDisplayNoRecordDataRow.AutoSize = True
         Me.chkDisplayNoRecordDataRow.Location = New System.Drawing.Point(10, 110)
         Me.chkDisplayNoRecordDataRow.Name = "chkDisplayNoRecordDataRow"
+        Me.chkDisplayNoRecordDataRow.Size = New System.Drawing.Size(192, 17)
         Me.chkDisplayNoRecordDataRow.TabIndex = 2
         Me.chkDisplayNoRecordDataRow.Text = "Show rows with no record"
         Me.chkDisplayNoRecordDataRow.UseVisualStyleBackColor = True
@@ -153,6 +155,7 @@ Partial Class frmConfigTcfColumnList
         Me.chkDisplayNotAvailableDataRow.AutoSize = True
         Me.chkDisplayNotAvailableDataRow.Location = New System.Drawing.Point(10, 134)
         Me.chkDisplayNotAvailableDataRow.Name = "chkDisplayNotAvailableDataRow"
+        Me.chkDisplayNotAvailableDataRow.Size = New System.Drawing.Size(255, 17)
         Me.chkDisplayNotAvailableDataRow.TabIndex = 3
         Me.chkDisplayNotAvailableDataRow.Text = "Show rows with not-available data"
         Me.chkDisplayNotAvailableDataRow.UseVisualStyleBackColor = True
