@@ -9,9 +9,10 @@ Public Class DialogTests
 
     ' The editor's string tables and group G1 holding one report R1 of the given type.
     Private Shared Function NewReport(ByVal tmpType As String) As Cfg.DBReportConfigClassUtil.DBReportConfigReportInfo
-        Dim tmpSrc = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_DBReport", "src")
-        Cfg.MLDNetUtil.mResourceSetMLText = New Resources.ResourceSet(New Resources.ResXResourceReader(Path.Combine(tmpSrc, "DBReportMLText.resx")))
-        Cfg.MLDNetUtil.mResourceSetMLMsgBox = New Resources.ResourceSet(New Resources.ResXResourceReader(Path.Combine(tmpSrc, "DBReportMLMsgBox.resx")))
+        With GetType(Cfg.frmConfigBasic).Assembly
+            Cfg.MLDNetUtil.mResourceSetMLText = New Resources.ResourceSet(.GetManifestResourceStream("DBReportConfig.DBReportMLText.resources"))
+            Cfg.MLDNetUtil.mResourceSetMLMsgBox = New Resources.ResourceSet(.GetManifestResourceStream("DBReportConfig.DBReportMLMsgBox.resources"))
+        End With
         Cfg.MLDNetUtil.DisableMsgBox = Cfg.MLDNetUtil.clsDisableMsgBox.Yes
         Cfg.DBReportRuntimeGlobal.gDataBaseInfo = {}
         Dim tmpGroup As New Cfg.DBReportConfigClassUtil.DBReportGroup With {.GroupName = "G1"}
@@ -142,6 +143,14 @@ Public Class DialogTests
             Assert.Equal("B", .XYDataSeriesDef.YDataColumnName)
             Assert.Equal(3, .XYDataSeriesDef.Symbol.ShapeID)
         End With
+    End Sub
+
+    <Fact>
+    Public Sub MacroDialogShowsTheTitlesMacroAtItsPlaceInTheList()
+        NewReport("TEXT")
+        Dim m As New Cfg.frmSelectMarco
+        m.LoadFormObj("REPORTTIME")
+        Assert.Equal(Cfg.MLDNetUtil.MLText("strMacroQueryReportTime"), m.cmbMarco.Text)
     End Sub
 
     <Fact>
