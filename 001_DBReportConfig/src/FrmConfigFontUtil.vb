@@ -10,8 +10,9 @@ Partial Public Class frmConfigFontUtil
     Public Sub LoadFormObj(ByVal tmpDBReportConfigTextAttr As DBReportConfigClassUtil.DBReportConfigTextAttr)
         Dim msText As String
 
+        mIsOK = False
         mDBReportConfigTextAttr.Font = tmpDBReportConfigTextAttr.Font
-        mDBReportConfigTextAttr.Brush = tmpDBReportConfigTextAttr.Brush
+        mDBReportConfigTextAttr.Brush = New SolidBrush(tmpDBReportConfigTextAttr.Brush.Color)
         mDBReportConfigTextAttr.Alignment = tmpDBReportConfigTextAttr.Alignment
 
         With Me
@@ -191,14 +192,14 @@ Partial Public Class frmConfigFontUtil
         End If
 
         mIsOK = True
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnCancel_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
         ' The form is hidden, not closed, so the caller can still read mIsOK and
         ' mDBReportConfigTextAttr.
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmConfigFontUtil_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
