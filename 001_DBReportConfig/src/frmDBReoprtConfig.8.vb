@@ -333,9 +333,6 @@ Partial Public Class frmDBReoprtConfig
         Call tmpADBReportConfigUtil.CloseProject()
         '開新檔
         Call tmpADBReportConfigUtil.OpenProject()
-        ' As after the tree's menu: under Mono a dialog that hides leaves the form disabled. The
-        ' same holds for About below.
-        Me.Enabled = True
     End Sub
 
 
@@ -370,7 +367,6 @@ Partial Public Class frmDBReoprtConfig
     Private Sub mnuHelpAbout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAbout.Click
         Dim frmDBReportConfigAboutDialog As New frmDBReportConfigAbout
         frmDBReportConfigAboutDialog.ShowDialog()
-        Me.Enabled = True
     End Sub
 
     Public Function LocateNode(ByVal tmpTreeView As TreeView, ByVal tmpTag As String) As TreeNode

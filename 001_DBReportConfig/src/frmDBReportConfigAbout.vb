@@ -21,7 +21,7 @@ Public Class frmDBReportConfigAbout
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' Hidden rather than closed, so the instance stays usable.
-        Me.Hide()
+        ' Ended through DialogResult rather than closed, so the instance stays usable.
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -96,18 +96,18 @@ Imports System.IO
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     ''' <summary>
-    ''' Hide rather than Close keeps the form alive so the caller can still read mIsOK and
-    ''' mProjName.
+    ''' Ending through DialogResult keeps the form alive so the caller can still read mIsOK and
+    ''' mProjName (and, unlike Hide under Mono, re-enables the window that opened it).
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If CheckFormObj() = True Then
             mIsOK = True
             mProjName = Trim(lblProjectName.Text)
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         Else
             If mFocusObj Is Nothing Then Exit Sub
             mFocusObj.Focus()
@@ -146,7 +146,7 @@ Imports System.IO
         If CheckFormObj() = True Then
             mIsOK = True
             mProjName = Trim(lblProjectName.Text)
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         Else
             If mFocusObj Is Nothing Then Exit Sub
             mFocusObj.Focus()

@@ -47,7 +47,7 @@
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     ''' <summary>
@@ -58,7 +58,7 @@
         If CheckFormObj() = True Then
             mIsOK = True
             mWksName = Trim(lblWksName.Text)
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 
@@ -79,7 +79,7 @@
         If CheckFormObj() = True Then
             mIsOK = True
             mWksName = Trim(lblWksName.Text)
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 

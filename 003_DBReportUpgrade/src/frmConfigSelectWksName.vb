@@ -46,7 +46,7 @@ Public Class frmConfigSelectWksName
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     ''' <summary>
@@ -57,7 +57,7 @@ Public Class frmConfigSelectWksName
         If CheckFormObj() Then
             mIsOK = True
             mWksName = Trim(lblWksName.Text)
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         End If
 
     End Sub
@@ -77,7 +77,7 @@ Public Class frmConfigSelectWksName
         If CheckFormObj() Then
             mIsOK = True
             mWksName = Trim(lblWksName.Text)
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 
