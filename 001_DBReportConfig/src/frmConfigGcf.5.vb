@@ -83,9 +83,8 @@ Partial Public Class frmConfigGcf
                 Else
                     .bLine = False
                 End If
-                ' Option Strict Off converts this text to a number implicitly, so non-numeric text
-                ' throws.
-                .LinePen.Width = tmpDataSeries.SubItems.Item(3).Text
+                ' A series drawn without a line has an empty width column, which Val reads as 0.
+                .LinePen.Width = Val(tmpDataSeries.SubItems.Item(3).Text)
                 .LinePen.Color = m_DBReportConfigClassUtil.GetFontColor(tmpDataSeries.SubItems.Item(4).Text)
                 .Symbol.ShapeID = tmpDataSeries.SubItems.Item(5).Text
                 .Symbol.Size = tmpDataSeries.SubItems.Item(6).Text
@@ -321,15 +320,16 @@ Partial Public Class frmConfigGcf
 	End Sub
 	
 	''' <summary>
-	''' Nothing is saved unless CheckFormObj passes. Hide keeps the form instance so the caller can
-	''' read mIsOK. The modified flag and Save menu are set only on OK.
+	''' Nothing is saved unless CheckFormObj passes. Ending the dialog through DialogResult keeps
+	''' the form instance so the caller can read mIsOK. The modified flag and Save menu are set
+	''' only on OK.
 	''' </summary>
 	Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If CheckFormObj() = True Then
             SaveFormObj()
             mIsOK = True
 
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
 
             gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True
@@ -345,7 +345,7 @@ Partial Public Class frmConfigGcf
 	Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
 
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
 	End Sub
 
     ''' <summary>

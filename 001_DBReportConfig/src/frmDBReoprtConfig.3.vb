@@ -51,6 +51,9 @@ Partial Public Class frmDBReoprtConfig
         ' ContextMenu.Show takes a position relative to the control, so the mouse position in tree
         ' coordinates is passed as it is.
         cmnutvDBReport.Show(tvDBReport, screenPoint)
+        ' Under Mono a dialog opened from one of the menu's items leaves the form disabled when
+        ' Show returns, and the tree then takes no more clicks.
+        Me.Enabled = True
 
         '----------------------------------------------------------------
         Dim tmpNodeTag As String
@@ -464,8 +467,10 @@ Partial Public Class frmDBReoprtConfig
                     Select Case UCase(.aDBReport(NewReportIndex).ReportType)
                         Case "TEXT"
                             Call mDBReportConfigUtil.EditTextReportSettings(tmpGroupIndex, NewReportIndex, 0)
+                            Call mDBReportConfigUtil.mktvTextDataColumns(mTVNodeNewTextColumnList, tmpGroupName, tmpReportName, .aDBReport(NewReportIndex).DBReportConfigTcf)
                         Case "CHART"
                             Call mDBReportConfigUtil.EditChartReportSettings(tmpGroupIndex, NewReportIndex, GcfType, 0)
+                            Call mDBReportConfigUtil.mktvChartDataSeries(mTVNodeNewTextColumnList, tmpGroupName, tmpReportName, .aDBReport(NewReportIndex).DBReportConfigGcf)
                     End Select
                 End If
             End If
