@@ -117,14 +117,14 @@ Imports System.Data.SqlDbType
             MLMsgBox(MsgBoxStyle.Critical, "msgExportToCSVFailed", Nothing)
         End If
 
-        ' The form is hidden whether the export succeeded or failed, so the instance can be shown
+        ' The dialog ends whether the export succeeded or failed, so the instance can be shown
         ' again.
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
 
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub btnSelectFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFile.Click

@@ -35,7 +35,7 @@ Public Class frmExportXML
 
     End Sub
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     
@@ -98,7 +98,7 @@ Public Class frmExportXML
             MLMsgBox(MsgBoxStyle.Critical, "msgExportToXMLFailed", Nothing)
         End If
 
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
 
     End Sub
 
