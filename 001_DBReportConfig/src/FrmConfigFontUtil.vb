@@ -197,7 +197,7 @@ Partial Public Class frmConfigFontUtil
 
     Private Sub btnCancel_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         mIsOK = False
-        ' The form is hidden, not closed, so the caller can still read mIsOK and
+        ' The dialog ends through DialogResult, not closed, so the caller can still read mIsOK and
         ' mDBReportConfigTextAttr.
         Me.DialogResult = DialogResult.Cancel
     End Sub

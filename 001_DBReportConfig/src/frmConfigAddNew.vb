@@ -27,7 +27,7 @@ Public Class frmConfigAddNew
     End Sub
 
     ''' <summary>
-    ''' Resets the result fields on every call, because the form is hidden rather than closed and
+    ''' Resets the result fields on every call, because the dialog ends rather than closes and
     ''' may be reused. Call this before showing the form. The type is matched case-insensitively,
     ''' and a type other than GROUP or REPORT leaves the captions unchanged.
     ''' </summary>
@@ -108,7 +108,7 @@ Public Class frmConfigAddNew
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If CheckFormObj() = True Then
-            ' The form is hidden, not closed, so the caller can still read mIsOK and mName
+            ' The dialog ends through DialogResult, not closed, so the caller can still read mIsOK and mName
             ' afterwards.
             mName = Trim(txtName.Text)
             mIsOK = True

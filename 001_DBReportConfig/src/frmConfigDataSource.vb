@@ -447,7 +447,7 @@
     End Sub
 
     ''' <summary>
-    ''' The form is hidden, not closed, so the caller can read mIsOK and mDBType afterwards. The
+    ''' The dialog ends through DialogResult, not closed, so the caller can read mIsOK and mDBType afterwards. The
     ''' modified flag and the Save menu are set only after a successful save.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -466,7 +466,7 @@
     End Sub
 
     ''' <summary>
-    ''' Hiding without saving leaves mIsOK False, as LoadFormObj set it.
+    ''' Ending without saving leaves mIsOK False, as LoadFormObj set it.
     ''' </summary>
     Private Sub btnCanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCanel.Click
         Me.DialogResult = DialogResult.Cancel

@@ -300,7 +300,7 @@ Public Class frmConfigQuery
         If CheckFormObj() = True Then
             mIsOK = True
             SaveFormObj()
-            ' The form is hidden rather than closed so the caller can still read mIsOK. The global
+            ' The dialog ends through DialogResult rather than closing, so the caller can still read mIsOK. The global
             ' modified flag and the Save menu item are updated only after a successful save.
             Me.DialogResult = DialogResult.OK
             DBReportGlobal.gIsModified = True

@@ -128,7 +128,7 @@ L0:
 	Private Sub btnOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnOK.Click
 		If CheckFormObj = True Then
 			mIsOK = True
-			' Hidden rather than closed, so mIsOK and the fields stay readable.
+			' Ended through DialogResult rather than closed, so mIsOK and the fields stay readable.
 			Me.DialogResult = DialogResult.OK
 			gIsModified = True
             gfrmDBReportConfigMain.mnuFileSave.Enabled = True

@@ -1,7 +1,7 @@
 <System.Reflection.Obfuscation(Exclude:=True, ApplyToMembers:=False)> _
 Public Class frmConfigUserDefineTick
     ''' <summary>
-    ''' True only after OK passes CheckFormObj; callers read it once the dialog is hidden.
+    ''' True only after OK passes CheckFormObj; callers read it once the dialog has ended.
     ''' </summary>
     Public mIsOK As Boolean
     Dim mFocusObj As Object

@@ -727,7 +727,7 @@ Public Class frmEditTcfColumn
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        ' The form is hidden, not closed, so the caller can still read mIsOK, which stays False
+        ' The dialog ends through DialogResult, not closed, so the caller can still read mIsOK, which stays False
         ' from loading.
         Me.DialogResult = DialogResult.Cancel
     End Sub

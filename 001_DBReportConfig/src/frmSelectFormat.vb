@@ -221,7 +221,7 @@ Public Class frmSelectFormat
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' The form is hidden, not closed, so the caller can still read mDateTimeString and mIsOK.
+        ' The dialog ends through DialogResult, not closed, so the caller can still read mDateTimeString and mIsOK.
         mDateTimeString = lblFormatCode.Text
         mIsOK = True
         Me.DialogResult = DialogResult.OK

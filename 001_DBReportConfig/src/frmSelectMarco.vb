@@ -92,7 +92,7 @@ Public Class frmSelectMarco
             Case 8 ' 報表時間
                 mMarcoName = "REPORTTIME"
         End Select
-        ' The form is hidden, not closed, so the caller can still read the public fields.
+        ' The dialog ends through DialogResult, not closed, so the caller can still read the public fields.
         Me.DialogResult = DialogResult.OK
     End Sub
 

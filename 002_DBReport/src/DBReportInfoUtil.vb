@@ -1287,7 +1287,7 @@ Public Class DBReportInfoUtil
                                     Select Case True
                                         Case QueryVariableType = "N" And QueryVariableContent = Space(0), _
                                                 QueryVariableType = "C" And QueryVariableContent = Space(0), _
-                                                UCase(QueryVariableType) Like "D*" And QueryVariableContent = Space(0)
+                                                (UCase(QueryVariableType) = "D" Or UCase(QueryVariableType) = "DATETIME") And QueryVariableContent = Space(0)
                                             QueryVariableContent = "Null"
                                         Case UCase(QueryVariableType) = "D", _
                                                 UCase(QueryVariableType) = "DATETIME"

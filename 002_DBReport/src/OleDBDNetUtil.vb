@@ -32,21 +32,20 @@ Public Class OleDBDNetUtil
     ''' </summary>
     Public Shared Function OpenMDBOleDbDataTable(ByVal tmpConn As OleDb.OleDbConnection, ByVal tmpCommandType As String, ByVal tmpCommandText As String, ByRef tmpDataAdapter As OleDb.OleDbDataAdapter, Optional ByRef tmpCommandBuilder As OleDb.OleDbCommandBuilder = Nothing) As DataTable
         Dim tmpDataTable As New DataTable
-        Dim tmpReader As IDataReader
         Dim tmpSQL As String = tmpCommandText
 
         If UCase(tmpCommandType) = "TABLENAME" Then tmpSQL = "SELECT * FROM [" & tmpCommandText & "]"
         Try
             tmpDataAdapter = New OleDb.OleDbDataAdapter(tmpSQL, tmpConn)
             tmpCommandBuilder = New OleDb.OleDbCommandBuilder(tmpDataAdapter)
-            tmpReader = tmpDataAdapter.SelectCommand.ExecuteReader()
-            If tmpReader.FieldCount = 0 Then
-                tmpDataTable.Columns.Add("RecordsAffected", GetType(Integer))
-                tmpDataTable.Rows.Add(tmpReader.RecordsAffected)
-            Else
-                Call New ReaderDataAdapter().FillFromReader(tmpDataTable, tmpReader)
-            End If
-            tmpReader.Close()
+            Using tmpReader As IDataReader = tmpDataAdapter.SelectCommand.ExecuteReader()
+                If tmpReader.FieldCount = 0 Then
+                    tmpDataTable.Columns.Add("RecordsAffected", GetType(Integer))
+                    tmpDataTable.Rows.Add(tmpReader.RecordsAffected)
+                Else
+                    Call New ReaderDataAdapter().FillFromReader(tmpDataTable, tmpReader)
+                End If
+            End Using
         Catch ex As Exception
             OleDbDNetUtilErrMsg = ex.Message
             Return Nothing

@@ -15,9 +15,9 @@ Public Class SettingDNetUtil
 
         If tmpContent Is Nothing Then Return tmpDefault
         For Each tmpLine In tmpContent.Split(New String() {vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
-            tmpLine = tmpLine.Trim()
-            If tmpLine.StartsWith("[") AndAlso tmpLine.EndsWith("]") Then
-                tmpCurSection = tmpLine.Substring(1, tmpLine.Length - 2).Trim()
+            ' The value is kept as written, so a trailing blank (the " " blank mark) survives.
+            If tmpLine.Trim().StartsWith("[") AndAlso tmpLine.Trim().EndsWith("]") Then
+                tmpCurSection = tmpLine.Trim().Trim("["c, "]"c).Trim()
             ElseIf tmpCurSection IsNot Nothing AndAlso String.Compare(tmpCurSection, tmpSection, True) = 0 Then
                 iPos = tmpLine.IndexOf("="c)
                 If iPos > 0 AndAlso String.Compare(tmpLine.Substring(0, iPos).Trim(), tmpKey, True) = 0 Then

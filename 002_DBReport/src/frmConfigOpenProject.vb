@@ -10,7 +10,7 @@ Imports System.IO
 
     ''' <summary>
     ''' Set True only by OK or double-click after CheckFormObj passes; callers read it with
-    ''' mProjName once the form is hidden.
+    ''' mProjName once the dialog has ended.
     ''' </summary>
     Public mIsOK As Boolean
     Public mProjName As String

@@ -51,7 +51,7 @@
     End Sub
 
     ''' <summary>
-    ''' Nothing happens unless a name is shown. Hide keeps mWksName readable after the dialog
+    ''' Nothing happens unless a name is shown. Ending through DialogResult keeps mWksName readable after the dialog
     ''' closes.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click

@@ -74,8 +74,8 @@ Partial Public Class frmRuntimeMain
     ''' </summary>
     Public mfrmReportData As frmReportData
     ''' <summary>
-    ''' Same lifetime rule as mfrmReportData: after a modeless close the form is disposed but this
-    ''' field keeps pointing at it, so test both Nothing and IsDisposed.
+    ''' Nothing until assigned. Closing the chart window only hides it (frmChartReport.OnClosing), so
+    ''' the form stays usable after the user closes it.
     ''' </summary>
     Public mfrmChartReport As frmChartReport
 

@@ -1,6 +1,3 @@
-Option Strict Off
-Option Explicit On
-
 ''' <summary>
 ''' The forms of the upgrade tool, made by NewDBReportUpgradeForms.
 ''' </summary>

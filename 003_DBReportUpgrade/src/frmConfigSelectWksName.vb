@@ -50,7 +50,7 @@ Public Class frmConfigSelectWksName
     End Sub
 
     ''' <summary>
-    ''' mIsOK turns True only after the check passes. Hide keeps the form alive, so callers can
+    ''' mIsOK turns True only after the check passes. Ending through DialogResult keeps the form alive, so callers can
     ''' still read mIsOK and mWksName.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click

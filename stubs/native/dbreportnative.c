@@ -17,21 +17,38 @@ int GetSystemDefaultLCID(void)
     return 1033;
 }
 
-/* user32 FindWindow: a top-level X11 window whose caption is the one asked for; 0 when none.
+/* user32 FindWindow: a top-level X11 window whose caption is the one asked for; 0 when none. A window manager puts
+   each top-level window inside a frame, so the frames' children are looked at too.
    Xlib is loaded at run time, so a machine without it simply finds no window. */
+static int (*queryTree)(Display *, Window, Window *, Window *, Window **, unsigned int *);
+static int (*fetchName)(Display *, Window, char **);
+static int (*xfree)(void *);
+
+static Window FindCaption(Display *dpy, Window parent, const char *caption, int depth)
+{
+    Window root, up, *children = NULL, found = 0;
+    unsigned int count = 0, i;
+    if (!queryTree(dpy, parent, &root, &up, &children, &count)) return 0;
+    for (i = 0; i < count && !found; i++) {
+        char *name = NULL;
+        if (fetchName(dpy, children[i], &name) && name != NULL) {
+            if (strcmp(name, caption) == 0) found = children[i];
+            xfree(name);
+        }
+        if (!found && depth > 0) found = FindCaption(dpy, children[i], caption, depth - 1);
+    }
+    if (children != NULL) xfree(children);
+    return found;
+}
+
 int FindWindow(const char *className, const char *caption)
 {
     void *x11 = dlopen("libX11.so.6", RTLD_LAZY);
     Display *(*openDisplay)(const char *);
-    int (*queryTree)(Display *, Window, Window *, Window *, Window **, unsigned int *);
-    int (*fetchName)(Display *, Window, char **);
-    int (*xfree)(void *);
     int (*closeDisplay)(Display *);
     Window (*defaultRoot)(Display *);
     Display *dpy;
-    Window root, parent, *children = NULL;
-    unsigned int count = 0, i;
-    int found = 0;
+    int found;
     (void)className;
     if (x11 == NULL || caption == NULL) return 0;
     openDisplay = dlsym(x11, "XOpenDisplay");
@@ -42,16 +59,7 @@ int FindWindow(const char *className, const char *caption)
     defaultRoot = dlsym(x11, "XDefaultRootWindow");
     dpy = openDisplay(NULL);
     if (dpy == NULL) return 0;
-    if (queryTree(dpy, defaultRoot(dpy), &root, &parent, &children, &count)) {
-        for (i = 0; i < count && !found; i++) {
-            char *name = NULL;
-            if (fetchName(dpy, children[i], &name) && name != NULL) {
-                if (strcmp(name, caption) == 0) found = (int)children[i];
-                xfree(name);
-            }
-        }
-        if (children != NULL) xfree(children);
-    }
+    found = (int)FindCaption(dpy, defaultRoot(dpy), caption, 1);
     closeDisplay(dpy);
     return found;
 }
