@@ -171,7 +171,7 @@ Public Class frmConfigDataSeries
     ''' <summary>
     ''' Label alignment 1/2/3 as the letter the font dialog uses; anything else is centred.
     ''' </summary>
-    Function AlignmentLetter(ByVal tmpAlignment As Integer) As String
+    Shared Function AlignmentLetter(ByVal tmpAlignment As Integer) As String
         Select Case tmpAlignment
             Case 1 : AlignmentLetter = "L"
             Case 3 : AlignmentLetter = "R"

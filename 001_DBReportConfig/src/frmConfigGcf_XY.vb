@@ -134,11 +134,7 @@ Public Class frmConfigGcf_XY
         With Label2TextAttr
             .Font = tmpLabel.Font
             .Brush = New SolidBrush(tmpLabel.Brush.Color)
-            Select Case tmpLabel.Alignment
-                Case 1 : .Alignment = "L"
-                Case 3 : .Alignment = "R"
-                Case Else : .Alignment = "C"
-            End Select
+            .Alignment = frmConfigDataSeries.AlignmentLetter(tmpLabel.Alignment)
         End With
     End Function
 
