@@ -50,6 +50,57 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
+    Public Sub APastedReportGetsItsOwnPageSettingsAndTheSourcesLogin()
+        OpenNewRpl()
+        Dim tmpSource = NewReport("R1", "TEXT")
+        tmpSource.PrinterPageSetting.Landscape = True
+        tmpSource.DataBaseInfo.dbUserID = "reader"
+        tmpSource.DataBaseInfo.dbPassword = "pw"
+        Dim tmpGroup1, tmpGroup2 As New DBReportConfig.DBReportConfigClassUtil.DBReportGroup
+        tmpGroup1.GroupName = "G1"
+        tmpGroup1.aDBReport = {tmpSource}
+        tmpGroup2.GroupName = "G2"
+        DBReportConfig.DBReportRuntimeGlobal.gDBReportConfig.aGroup = {tmpGroup1, tmpGroup2}
+
+        Dim tmpCopy As DBReportConfig.DBReportConfigClassUtil.DBReportConfigReportInfo = Nothing
+        With DBReportConfig.DBReportConfigGlobal.gfrmDBReportConfigMain
+            .LoadFormObj()
+            .CopyReport("G1", "R1", tmpCopy)
+            Assert.True(.PasteReport("G2", tmpCopy.Copy))
+        End With
+
+        Assert.True(tmpSource.PrinterPageSetting.Landscape)
+        With tmpGroup2.aDBReport(0).DataBaseInfo
+            Assert.Equal({"reader", "pw"}, {.dbUserID, .dbPassword})
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub AQueryVariablesLengthIsShownAgainWhenTheSavedReportIsReopened()
+        Dim tmpPath As String = OpenNewRpl()
+        Dim tmpReport = NewReport("R1", "TEXT")
+        Dim tmpVariable As New DBReportConfig.DBReportConfigClassUtil.QueryTextVariableDef
+        tmpVariable.QueryFieldDataDef.FieldType = "N"
+        tmpVariable.QueryFieldDataDef.DataLength = 6
+        tmpVariable.UIControl_Length = 6
+        tmpReport.QueryTextFilterStr = "Temp < {1}"
+        tmpReport.aQueryTextVariableDef = {tmpVariable}
+        Dim tmpGroup As New DBReportConfig.DBReportConfigClassUtil.DBReportGroup
+        tmpGroup.GroupName = "G1"
+        tmpGroup.aDBReport = {tmpReport}
+        DBReportConfig.DBReportRuntimeGlobal.gDBReportConfig.aGroup = {tmpGroup}
+
+        Assert.True(New DBReportConfig.DBReportConfigUtil().SaveDBSetting2MDB())
+        DBReportConfig.DBReportConfigMain.OpenProj(tmpPath)
+        Call New DBReportConfig.DBReportConfigUtil().ReadDBReportAllGroupSetting()
+
+        With DBReportConfig.DBReportConfigGlobal.gfrmConfigQuery
+            .LoadFormObj(0, 0)
+            Assert.Equal("6", .lstVariables.Items(0).SubItems(3).Text)
+        End With
+    End Sub
+
+    <Fact>
     Public Sub AGroupNeedsANameNoOtherGroupHas()
         OpenNewRpl()
         Dim tmpGroup As New DBReportConfig.DBReportConfigClassUtil.DBReportGroup

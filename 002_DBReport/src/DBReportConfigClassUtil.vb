@@ -98,8 +98,8 @@ Public Class DBReportConfigClassUtil
 
         ''' <summary>
         ''' Returns a new report definition. Tcf, Gcf, titles, column attributes, fields, query
-        ''' fields and text variables go through their own Copy methods. conn and PrinterPageSetting
-        ''' are assigned, so the copy holds the same objects as the source.
+        ''' fields, text variables and PrinterPageSetting go through their own Copy or Clone methods.
+        ''' conn is assigned, so the copy holds the same connection as the source.
         ''' </summary>
         Public Function Copy() As DBReportConfigReportInfo
             Dim i As Integer = 0
@@ -137,8 +137,10 @@ Public Class DBReportConfigClassUtil
                 .dbDataSourceDefineType = Me.dbDataSourceDefineType
                 .dbDBTypeName = Me.dbDBTypeName
                 ' Called on the copy's own DataBaseInfo with the source passed in, whereas the
-                ' other members are assigned.
+                ' other members are assigned. That Copy leaves out the user ID and password.
                 .DataBaseInfo.Copy(Me.DataBaseInfo)
+                .DataBaseInfo.dbUserID = Me.DataBaseInfo.dbUserID
+                .DataBaseInfo.dbPassword = Me.DataBaseInfo.dbPassword
                 .dbUdlFilePath = Me.dbUdlFilePath
                 .dbSQLSelectCmd = Me.dbSQLSelectCmd
                 .ReportTitle1 = Me.ReportTitle1.Copy
@@ -152,7 +154,7 @@ Public Class DBReportConfigClassUtil
                 .IsTaiwanYear = Me.IsTaiwanYear
                 .DateOrderType = Me.DateOrderType
                 .PaperDirection = Me.PaperDirection
-                .PrinterPageSetting = Me.PrinterPageSetting
+                .PrinterPageSetting = Me.PrinterPageSetting.Clone
                 .EnableOpenFileDialog = Me.EnableOpenFileDialog
                 .OpenFileDialogInitialFolder = Me.OpenFileDialogInitialFolder
                 .OpenFileDialogSkeleton = Me.OpenFileDialogSkeleton

@@ -225,6 +225,7 @@ Public Class DBReportSettingUtil
                     .QueryFieldDataDef.FieldPromptMsg = Items(0)
                     .QueryFieldDataDef.FieldType = Items(1)
                     .UIControl_Length = Val(Items(2))
+                    .QueryFieldDataDef.DataLength = .UIControl_Length
                     .UIControl = Items(3)
                     .QueryFieldDataDef.InitValueOrMarco = Items(4)
                     .QueryFieldDataDef.FieldData = Items(4)
