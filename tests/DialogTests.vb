@@ -182,4 +182,26 @@ Public Class DialogTests
         End With
     End Sub
 
+    <Fact>
+    Public Sub TheSeriesTreeRebuiltFromASeriesNodeKeepsItsChartSelected()
+        NewReport("CHART")
+        With Cfg.DBReportRuntimeGlobal.gDBReportConfig.aGroup(0)
+            .aDBReport = {.aDBReport(0), New Cfg.DBReportConfigClassUtil.DBReportConfigReportInfo With {.ReportName = "R2", .ReportType = "CHART"}}
+            .aDBReport(0).DBReportConfigGcf.aDataSeriesDef = {New Cfg.ChartReport.DataSeriesDef With {.DataColumnName = "V"}}
+            .aDBReport(1).DBReportConfigGcf.aDataSeriesDef = {New Cfg.ChartReport.DataSeriesDef With {.DataColumnName = "X"}}
+            .aDBReport(0).Name = "R1"
+            .aDBReport(1).Name = "R2"
+        End With
+        Dim f As New Cfg.frmDBReoprtConfig
+        Cfg.DBReportGlobal.gTableStyle = f.dbGridConfigRight.TableStyles.Cast(Of Windows.Forms.DataGridTableStyle).ToArray()
+        f.LoadFormObj()
+        f.Show()
+        Dim tmpSeries = f.tvDBReport.Nodes(0).Nodes(0).Nodes(0).Nodes(2).Nodes(3)
+        f.tvDBReport.SelectedNode = tmpSeries.Nodes(0)
+        ' What Modify, Add and Delete Data Series do after their edit.
+        f.mktvDataSeriesNodes(tmpSeries.Nodes(0))
+        Assert.Equal("V", tmpSeries.Nodes(0).Text)
+        Assert.Contains(":R1:", CStr(f.tvDBReport.SelectedNode.Tag))
+    End Sub
+
 End Class
