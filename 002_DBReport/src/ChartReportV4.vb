@@ -2321,7 +2321,7 @@ Public Class ChartReport
         '
         Dim tmpLabelText As String
         ' The major unit name, for example "Hour", is printed as the axis unit, level with the top
-        ' of the tick label band.
+        ' of the tick label band, moved there by a transform as DrawLegend moves its texts.
         tmpLabelText = Me.AxisDateTime.MajorTickDateTimeInterval.Unit
         tmpTickLabelSizeF = TextRenderer.MeasureText(tmpLabelText, _
                                       Me.AxisDateTime.TickLabel.Font)
@@ -2329,11 +2329,13 @@ Public Class ChartReport
                               Me.rectTickLabelX.Top, _
                               tmpTickLabelSizeF.Width, _
                               tmpTickLabelSizeF.Height)
+        tmpGraphics.TranslateTransform(tmpRect.X, tmpRect.Y)
         tmpGraphics.DrawString(tmpLabelText, _
                                Me.AxisDateTime.TickLabel.Font, _
                                Me.AxisDateTime.TickLabel.Brush, _
-                               tmpRect.X, _
-                               tmpRect.Y)
+                               0, _
+                               0)
+        tmpGraphics.TranslateTransform(-tmpRect.X, -tmpRect.Y)
         '
       End If
 
@@ -2668,9 +2670,12 @@ Public Class ChartReport
                                            tmpPt, _
                                            tmpDataSeriesDef.Symbol, _
                                            tmpRectX)
+          ' A transform moves the text: Mono's printer graphics takes a string's own x and y as points.
+          tmpGraphics.TranslateTransform(tmpRect2.X, tmpRect2.Y)
           tmpGraphics.DrawString(tmptext, _
                                 .Font, _
-                                .Brush, tmpRect2.X, tmpRect2.Y)
+                                .Brush, 0, 0)
+          tmpGraphics.TranslateTransform(-tmpRect2.X, -tmpRect2.Y)
 
           VShift = VShift + tmpSize.Height
         Next
