@@ -244,8 +244,12 @@ Partial Public Class frmDBReoprtConfig
     ' ********************************************************************************/
     Private Sub mnuHelpContent_Click(ByVal sender As System.Object, _
                                      ByVal e As System.EventArgs) Handles mnuHelpContent.Click
-        ' Opens the help address with the system's default handler, without a topic id.
-        Process.Start(gHtmlUrl)
+        ' Opens the help address with the system's default handler, without a topic id; with no
+        ' address, or no such file, nothing opens and the editor goes on.
+        Try
+            Process.Start(gHtmlUrl)
+        Catch
+        End Try
     End Sub
 
     Private Sub frmDBReoprtConfig_HelpButtonClicked(ByVal sender As Object, _

@@ -399,7 +399,11 @@ Partial Public Class frmRuntimeMain
     End Sub
 
     Private Sub mnuHelpContents_Click(sender As Object, e As EventArgs) Handles mnuHelpContents.Click
-        System.Diagnostics.Process.Start(DBReportGlobal.gHtmlUrl)
+        ' With no help address, or no such file, nothing opens and the viewer goes on.
+        Try
+            System.Diagnostics.Process.Start(DBReportGlobal.gHtmlUrl)
+        Catch
+        End Try
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
