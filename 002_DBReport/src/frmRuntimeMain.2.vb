@@ -286,9 +286,9 @@ Partial Public Class frmRuntimeMain
         Next
         cmbSelectGroup.SelectedIndex = tmpSelectedGroupIndex
         lblSelectedGroupName.Text = cmbSelectGroup.Text
-        tmpSize = mGraphics.MeasureString(cmbSelectGroup.Text, Me.Font)
-        '以下修改為直接看文字長度決定總長度, 而不是以每個字元為單位
-        txtSelectedGroupName.Width = tmpSize.Width + 50
+        ' The fixed box takes the list's size, also as its minimum (Mono sizes it to its text).
+        txtSelectedGroupName.TextBox.MinimumSize = cmbSelectGroup.Size
+        txtSelectedGroupName.Width = cmbSelectGroup.Width
         txtSelectedGroupName.Text = cmbSelectGroup.Text
         ' A report is picked only when gCurReportName is non-empty. Otherwise the report combo
         ' keeps whatever mkcbxReportName left selected.
@@ -321,9 +321,9 @@ Partial Public Class frmRuntimeMain
                 Next
                 cmbSelectReport.SelectedIndex = tmpSelectedReportIndex
                 lblSelectedReportName.Text = cmbSelectReport.SelectedText
-                tmpSize = mGraphics.MeasureString(cmbSelectReport.Text, Me.Font)
-                '以下修改為直接看文字長度決定總長度, 而不是以每個字元為單位
-                txtSelectedReportName.Width = tmpSize.Width + 50
+                ' The fixed box takes the list's size, also as its minimum (Mono sizes it to its text).
+                txtSelectedReportName.TextBox.MinimumSize = cmbSelectReport.Size
+                txtSelectedReportName.Width = cmbSelectReport.Width
                 txtSelectedReportName.Text = cmbSelectReport.Text
             End If
         End If
