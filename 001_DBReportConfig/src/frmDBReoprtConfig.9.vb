@@ -103,6 +103,9 @@ Partial Public Class frmDBReoprtConfig
                 Exit Sub
         End Select
 
+        ' Removing the selected series node makes the tree select the next row, which may belong to
+        ' another report; the list node is selected first, so the chart stays the selected report.
+        If ptrTreeNode.Nodes.Contains(tvDBReport.SelectedNode) Then tvDBReport.SelectedNode = ptrTreeNode
         DBReportConfigUtil.RemovetvChildNodes(ptrTreeNode)
         DBReportConfigUtil.mktvChartDataSeries(ptrTreeNode, _
                                                mSelectedGroupName, _
@@ -244,8 +247,12 @@ Partial Public Class frmDBReoprtConfig
     ' ********************************************************************************/
     Private Sub mnuHelpContent_Click(ByVal sender As System.Object, _
                                      ByVal e As System.EventArgs) Handles mnuHelpContent.Click
-        ' Opens the help address with the system's default handler, without a topic id.
-        Process.Start(gHtmlUrl)
+        ' Opens the help address with the system's default handler, without a topic id; with no
+        ' address, or no such file, nothing opens and the editor goes on.
+        Try
+            Process.Start(gHtmlUrl)
+        Catch
+        End Try
     End Sub
 
     Private Sub frmDBReoprtConfig_HelpButtonClicked(ByVal sender As Object, _
