@@ -2961,6 +2961,9 @@ Public Class DBReportConfigUtil
             Exit Function
         End If
 
+        ' Removing the selected node makes the tree select the next row, which may belong to another
+        ' report; the parent is selected first, so its report stays the selected one.
+        If tmpParentNode.Nodes.Contains(tmpParentNode.TreeView.SelectedNode) Then tmpParentNode.TreeView.SelectedNode = tmpParentNode
         ' The loop runs backwards so that removing a node does not shift the ones still to visit.
         For I = tmpParentNode.Nodes.Count - 1 To 0 Step -1
             tmpParentNode.Nodes(I).Remove()

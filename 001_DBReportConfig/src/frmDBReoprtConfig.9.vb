@@ -103,9 +103,6 @@ Partial Public Class frmDBReoprtConfig
                 Exit Sub
         End Select
 
-        ' Removing the selected series node makes the tree select the next row, which may belong to
-        ' another report; the list node is selected first, so the chart stays the selected report.
-        If ptrTreeNode.Nodes.Contains(tvDBReport.SelectedNode) Then tvDBReport.SelectedNode = ptrTreeNode
         DBReportConfigUtil.RemovetvChildNodes(ptrTreeNode)
         DBReportConfigUtil.mktvChartDataSeries(ptrTreeNode, _
                                                mSelectedGroupName, _
