@@ -199,4 +199,42 @@ Public Class ReportJobsTests
         Assert.Fail("No printed file in " & tmpFolder)
     End Sub
 
+    <Fact>
+    Public Sub ARepeatQueryOpensTheCurrentCellWithTheReportsColumnFormat()
+        Dim r = NewTextReport("ReportJobsRepeat", "0,A,1", "60,B,2")
+        Dim f = NewMainWindow(r)
+        Dim tmpTime As Windows.Forms.DataGridTextBoxColumn
+
+        f.btnQueryReport.PerformClick()
+        f.btnQueryReport.PerformClick()
+        tmpTime = f.mfrmReportData.DataGrid.TableStyles(0).GridColumnStyles(0)
+        Assert.Equal("Time" & vbCrLf, tmpTime.HeaderText)
+        Assert.Equal("2024/05/01 00:00", tmpTime.TextBox.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ATextReportQueriedAfterAChartReportShowsItsGridMaximisedWithItsTitle()
+        Dim r = NewTextReport("ReportJobsAfterChart", "0,A,1", "60,B,2")
+        Dim c = NewTextReport("ReportJobsChart", "0,A,1", "60,B,2")
+        Dim f = NewMainWindow(r)
+        c.ReportType = "CHART"
+        With c.ChartReportDef
+            .ChartType = "DateTimeChart"
+            .AxisY = New ChartReport.Axis
+            .AxisDateTime = New ChartReport.DateTimeAxis
+            .aDataSeriesDef = {New ChartReport.DataSeriesDef With {.DataColumnName = "V", .LegendText = "V"}}
+        End With
+        DBReportRuntimeGlobal.gDBReportInfo.aReport = {r, c}
+
+        DBReportRuntimeGlobal.gDBReportInfo.CurReportIndex = 1
+        f.btnQueryReport.PerformClick()
+        DBReportRuntimeGlobal.gDBReportInfo.CurReportIndex = 0
+        f.btnQueryReport.PerformClick()
+        Assert.Equal(Windows.Forms.FormWindowState.Maximized, f.mfrmReportData.WindowState)
+        Assert.Same(f.mfrmReportData, f.ActiveMdiChild)
+        Assert.StartsWith("Report Data:", f.ActiveMdiChild.Text)
+        f.Close()
+    End Sub
+
 End Class

@@ -181,7 +181,6 @@ Public Class frmReportData
 
                 vDateFormat = "yyyy/MM/dd HH:mm:ss"
                 DataGridUtil.DataGridLoadDataSource(Me, Me.DataGrid, .ReportDataTable, vDateFormat, vFieldName)
-                .ReportDataTable.DefaultView.AllowNew = False
 
                 vDataGridTableStyle = DataGrid.TableStyles(0)
                 If UCase(.ReportType) = "CHART" Then
@@ -228,6 +227,8 @@ Public Class frmReportData
                         i = i + 1
                     Next
                 End If
+                ' Set after the titles and formats: it moves the grid to its first cell, which a grid on screen opens for editing and paints.
+                .ReportDataTable.DefaultView.AllowNew = False
 
                 i = .ReportDataTable.DefaultView.Count
                 If i > 0 Then
@@ -263,6 +264,8 @@ Public Class frmReportData
 
     Public Sub ClearFormObj()
         Me.Text = "No report"
+        ' Unbound while still shown, so the cell being edited closes its edit box before the grid hides.
+        DataGrid.DataSource = Nothing
         DataGrid.Hide()
     End Sub
 

@@ -676,6 +676,8 @@ Partial Public Class frmRuntimeMain
 
                 Me.mfrmChartReport.mbLoadFormObjOK = False
                 Me.mfrmChartReport.Hide()
+                ' A chart window shown maximised leaves the data window restored.
+                Me.mfrmReportData.WindowState = FormWindowState.Maximized
             End If
 
             If tmpReportInfo.ReportDataTable Is Nothing = False Then
