@@ -237,4 +237,18 @@ Public Class ReportJobsTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub FileExitClosesThePreviewAfterAQueryWhileClosingTheDataWindowAloneHidesIt()
+        Dim r = NewTextReport("ReportJobsPreviewExit", "0,A,1")
+        Dim f = NewMainWindow(r)
+        f.mIsDBReportConfigPreview = True
+
+        f.btnQueryReport.PerformClick()
+        f.mfrmReportData.Close()
+        Assert.False(f.mfrmReportData.Visible)
+        Assert.True(f.Visible)
+        f.mnuFileExit.PerformClick()
+        Assert.False(f.Visible)
+    End Sub
+
 End Class

@@ -349,12 +349,14 @@ Partial Public Class frmRuntimeMain
 
     ''' <summary>
     ''' Saves the grid column widths when the window closes. This relies on LoadFormObj having
-    ''' created mfrmReportData.
+    ''' created mfrmReportData. The data and chart windows cancel their own closing to hide; the
+    ''' main window closes all the same.
     ''' </summary>
     Private Sub frmRuntimeMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         With mfrmReportData
             Call .LogDataGridColumnWidth2Registry()
         End With
+        e.Cancel = False
     End Sub
 
     ''' <summary>
