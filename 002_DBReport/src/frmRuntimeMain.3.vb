@@ -18,9 +18,9 @@ Partial Public Class frmRuntimeMain
         ToolStripQueryFieldData3.Width = Me.Width
         ToolStripQueryText.Width = Me.Width
         ToolStripQueryReport.Width = Me.Width
-        ' Mono lays a tool-strip text box out at the width of its text; the box's own minimum keeps its set width.
+        ' Mono lays a tool-strip text box out at the width of its text; the box's own minimum keeps its set width. Boxes disposed at exit are left alone.
         For Each tmpTextBox As ToolStripTextBox In New ToolStripTextBox() {txtDBFilePath, txtSQLServerName, txtSQLServerDatabaseName, txtSQLServerUserID, txtSQLServerPassword, txtOracleServiceName, txtOracleUserName, txtOraclePassword, ToolStriptxtQueryText1, ToolStriptxtQueryText2, ToolStriptxtQueryText3}
-            tmpTextBox.TextBox.MinimumSize = tmpTextBox.Size
+            If Not (tmpTextBox.TextBox.Disposing OrElse tmpTextBox.TextBox.IsDisposed) Then tmpTextBox.TextBox.MinimumSize = tmpTextBox.Size
         Next
 
     End Sub
