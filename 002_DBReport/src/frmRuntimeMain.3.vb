@@ -10,6 +10,8 @@ Partial Public Class frmRuntimeMain
     ''' not clipped when the form is resized.
     ''' </summary>
     Private Sub frmRuntimeMain_Layout(sender As System.Object, e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
+        ' After End, Mono's finalizers dispose the tool-strip boxes once the display is closed: the layout that starts is left alone.
+        If Environment.HasShutdownStarted Then Exit Sub
 
         ToolStripQueryDateTimeA.Width = Me.Width
         ToolStripQueryDateTimeB.Width = Me.Width
@@ -18,9 +20,9 @@ Partial Public Class frmRuntimeMain
         ToolStripQueryFieldData3.Width = Me.Width
         ToolStripQueryText.Width = Me.Width
         ToolStripQueryReport.Width = Me.Width
-        ' Mono lays a tool-strip text box out at the width of its text; the box's own minimum keeps its set width. Boxes disposed at exit are left alone.
+        ' Mono lays a tool-strip text box out at the width of its text; the box's own minimum keeps its set width.
         For Each tmpTextBox As ToolStripTextBox In New ToolStripTextBox() {txtDBFilePath, txtSQLServerName, txtSQLServerDatabaseName, txtSQLServerUserID, txtSQLServerPassword, txtOracleServiceName, txtOracleUserName, txtOraclePassword, ToolStriptxtQueryText1, ToolStriptxtQueryText2, ToolStriptxtQueryText3}
-            If Not (tmpTextBox.TextBox.Disposing OrElse tmpTextBox.TextBox.IsDisposed) Then tmpTextBox.TextBox.MinimumSize = tmpTextBox.Size
+            tmpTextBox.TextBox.MinimumSize = tmpTextBox.Size
         Next
 
     End Sub
