@@ -103,6 +103,7 @@ Public Class DrawTests
         Assert.False(tmpForm.ToolStripButtonCursorMoveNext.Enabled)
         Assert.Same(tmpReport.ReportDataTable.Rows(71), tmpReport.ChartReportDef.Cursor.CursorDataRowView.Row)
         Assert.Equal(12.1, tmpReport.ChartReportDef.Cursor.aDataLabelInfo(1).Data, 6)
+        tmpForm.Dispose()
     End Sub
 
     <Fact>

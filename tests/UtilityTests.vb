@@ -1,5 +1,7 @@
 Imports DBReport
 
+<Assembly: DisposeOpenForms>
+
 Public Class UtilityTests
 
     <Fact>
@@ -18,4 +20,17 @@ Public Class UtilityTests
         Assert.False(PPPMANUtil.PPP_CheckX(4, 17, 4))
     End Sub
 
+End Class
+
+' Each test leaves no window open for the next: a window left behind paints, or closes on Application.Exit, with
+' another test's settings.
+<AttributeUsage(AttributeTargets.Assembly)>
+Public Class DisposeOpenFormsAttribute
+    Inherits Sdk.BeforeAfterTestAttribute
+
+    Public Overrides Sub After(ByVal methodUnderTest As Reflection.MethodInfo)
+        For Each tmpForm As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray()
+            tmpForm.Dispose()
+        Next
+    End Sub
 End Class
