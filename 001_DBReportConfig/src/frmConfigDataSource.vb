@@ -80,7 +80,8 @@
 
         Select Case UCase(mDBType)
             Case "ACCESS", "ACCESS2007"
-                Me.rdoAccess.Checked = True
+                Me.rdoAccess.Checked = (UCase(mDBType) = "ACCESS")
+                Me.rdoAccess2007.Checked = (UCase(mDBType) = "ACCESS2007")
                 Me.txtAccessFilePath.Text = dbInfo.dbFilePath
                 Me.txtAccessUserID.Text = dbInfo.dbUserID
                 Me.txtAccessPassword.Text = dbInfo.dbPassword
