@@ -64,6 +64,7 @@ Partial Public Class frmConfigGcf
         ' the list do not survive. An empty list leaves both arrays Nothing.
         m_DBReportConfigGcf.aDataSeriesDef = Nothing
         m_DBReportConfigGcf.RegressionDef.aColumnRegressDef = Nothing
+        m_DBReportConfigGcf.RegressionDef.bIsEnabled = False
 
         ' List order becomes series order. ListView SubItems(0) is the item's own text.
         For Each tmpDataSeries In lstDataSeries.Items
@@ -166,8 +167,8 @@ Partial Public Class frmConfigGcf
                         Case 0
                             .aColumnRegressDef(i).RegressMethod = aTmpStr(0)
                             ' In this single-line If, both statements after Then run only when the
-                            ' method is 1. The group-wide RegressionDef.bIsEnabled is only ever
-                            ' set True here. Nothing in this method sets it False.
+                            ' method is 1. The group-wide RegressionDef.bIsEnabled is cleared
+                            ' before the loop and set True here when any column enables it.
                             If Val(aTmpStr(0)) = 1 Then .bIsEnabled = True : .aColumnRegressDef(i).bIsEnabled = True Else .aColumnRegressDef(i).bIsEnabled = False
                         Case 1 : If Val(aTmpStr(1)) = 1 Then .aColumnRegressDef(i).bAutoRegressionForNoRecord = True Else .aColumnRegressDef(i).bAutoRegressionForNoRecord = False
                         Case 2 : If Val(aTmpStr(2)) = 1 Then .aColumnRegressDef(i).bAutoRegressionForNoData = True Else .aColumnRegressDef(i).bAutoRegressionForNoData = False
