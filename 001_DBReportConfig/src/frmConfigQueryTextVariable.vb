@@ -60,6 +60,7 @@ Option Explicit On
 				txtItemList.Text = .SubItems(6).Text
 				If UCase(.SubItems(7).Text) = "YES" Then
 					chkIsKeyinValue.Checked = True
+					txtEmptyErrorMsg.Enabled = chkIsKeyinValue.Checked
 					' The error message is read only when the variable is required.
 					txtEmptyErrorMsg.Text = .SubItems(8).Text
 				Else
