@@ -71,14 +71,14 @@ Partial Public Class frmDBReoprtConfig
                 End If
             ' All these tags share the layout Type:Group:Report, so fields 2 and 3 locate the
             ' report.
-            Case "REPORT", "BASICSETTINGS", "QUERYSETTINGS", "COLUMNLIST", "GCF", "DATASERIES", "COLUMN", "TCF", "DATASERIESLIST"
+            Case "REPORT", "BASICSETTINGS", "QUERYSETTINGS", "COLUMNLIST", "GCF", "DATASERIES", "COLUMN", "TCF", "DATASERIESLIST", "COLUMNSETTINGS"
                 mSelectedGroupIndex = tmpDBReportConfigUtil.FindDBReportGroupIndex(aNodeTag(2), mSelectedGroup)
                 mSelectedReportIndex = tmpDBReportConfigUtil.FindReportIndex(aNodeTag(2), aNodeTag(3), mSelectedReport)
                 If mSelectedReportIndex <> -1 Then
                     mSelectedGroupName = aNodeTag(2)
                     mSelectedReportName = aNodeTag(3)
                 Else
-                    Debugger.Break()
+                    If Debugger.IsAttached Then Debugger.Break()
                     ' Both names are cleared so the menu cannot act on a report that no longer
                     ' matches.
                     mSelectedGroupName = Space(0)
@@ -524,8 +524,8 @@ Partial Public Class frmDBReoprtConfig
         tmpGroupIndex = mDBReportConfigUtil.FindDBReportGroupIndex(tmpSourceGroupName, Nothing)
         NewReportIndex = mDBReportConfigUtil.FindReportIndex(tmpSourceGroupName, tmpSourceReportName, defaultNewDBReportConfigReportInfo)
 
-        ' If the source group is unknown, the ByRef argument is left as the caller passed it.
-        If tmpGroupIndex = -1 Then
+        ' If the source group or report is unknown, the ByRef argument is left as the caller passed it.
+        If tmpGroupIndex = -1 OrElse NewReportIndex = -1 Then
             Exit Function
         Else
             tmpNewDBReportConfigReportInfo = New DBReportConfigClassUtil.DBReportConfigReportInfo
@@ -533,6 +533,7 @@ Partial Public Class frmDBReoprtConfig
             ' Name and ReportName are both set, as AddDBReport keeps them equal.
             tmpNewDBReportConfigReportInfo.ReportName = tmpReportName
             tmpNewDBReportConfigReportInfo.Name = tmpReportName
+            CopyReport = True
         End If
 
     End Function
