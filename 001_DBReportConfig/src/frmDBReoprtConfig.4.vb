@@ -250,6 +250,7 @@ Partial Public Class frmDBReoprtConfig
                             dsNode = nodeChart.Nodes.Add("", MLDNetUtil.MLText("strtvTagXY_DataSeries", False), imgIdx, iIndex1)
                             dsNode.Tag = DBREPORT_DATASERIESLIST & tmpGroupName & LEVEL_TAG_SEPERATOR & tmpReportName & LEVEL_TAG_SEPERATOR & _
                                 DBREPORT_CHART & LEVEL_TAG_SEPERATOR & tmpChartType
+                            tmpDBReportConfigUtil.mktvChartDataSeries(dsNode, tmpGroupName, tmpReportName, .DBReportConfigGcf)
                         Else
                             'Create and add child node for Y axis
                             tmpNodeText = MLDNetUtil.MLText("strtvTagAxisY", False)
