@@ -135,7 +135,7 @@ Partial Public Class frmDBReoprtConfig
       ' The preview works on the group last chosen in the tree, through the global current
       ' group.
       gCurDBReportGroup = gDBReportConfig.aGroup(mSelectedGroupIndex)
-      If gCurDBReportGroup Is Nothing Then Exit Sub
+      If gCurDBReportGroup Is Nothing Then frmMain.Dispose() : Exit Sub
       gCurGroupName = gCurDBReportGroup.GroupName
 
       ' Yes saves before the group settings are read. No previews without saving. Cancel stops
@@ -147,6 +147,7 @@ Partial Public Class frmDBReoprtConfig
                   DBReportConfigUtilObj.SaveDBSetting2MDB()
 
               Case MsgBoxResult.Cancel
+                  frmMain.Dispose()
                   Exit Sub
           End Select
 
@@ -161,6 +162,7 @@ Partial Public Class frmDBReoprtConfig
       With frmMain
           .LoadFormObj(True)
           .ShowDialog()
+          .Dispose()
 
       End With
 
