@@ -365,8 +365,9 @@ Partial Public Class frmDBReoprtConfig
     End Sub
 
     Private Sub mnuHelpAbout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAbout.Click
-        Dim frmDBReportConfigAboutDialog As New frmDBReportConfigAbout
-        frmDBReportConfigAboutDialog.ShowDialog()
+        Using frmDBReportConfigAboutDialog As New frmDBReportConfigAbout
+            frmDBReportConfigAboutDialog.ShowDialog()
+        End Using
     End Sub
 
     Public Function LocateNode(ByVal tmpTreeView As TreeView, ByVal tmpTag As String) As TreeNode
