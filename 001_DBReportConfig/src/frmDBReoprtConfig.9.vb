@@ -457,7 +457,9 @@ Partial Public Class frmDBReoprtConfig
                                                                           mSelectedReport)
 
                 If mSelectedReportIndex = -1 Then
-                    Stop
+                    e.CancelEdit = True
+                    tvDBReport.LabelEdit = False
+                    Exit Sub
                 Else
                     mSelectedGroupName = aryStr(2)
                     mSelectedReportName = aryStr(3)
@@ -485,14 +487,25 @@ Partial Public Class frmDBReoprtConfig
                     .aGroup(mSelectedGroupIndex).aDBReport(mSelectedReportIndex).Name = strNewNodeText
                 End With
 
+                Dim ptrReportNode As TreeNode = e.Node
+                Dim aryTmp(6) As Object
+                Do
+                    DBReportConfigUtil.ParseNodeTag(ptrReportNode.Tag, aryTmp, ":")
+                    If UCase(aryTmp(1)) = "REPORT" Then Exit Do
+                    ptrReportNode = ptrReportNode.Parent
+                Loop
+
                 'xml
-                e.Node.Text = strNewNodeText
+                ptrReportNode.Text = strNewNodeText
+                If Not (ptrReportNode Is e.Node) Then
+                    e.CancelEdit = True
+                End If
 
                 ' Rewrites the tag with the new report name, so lookups by field 3 find the
                 ' renamed report.
-                DBReportConfigUtil.RenameNodeTag(e.Node, _
+                DBReportConfigUtil.RenameNodeTag(ptrReportNode, _
                                                  "REPORT", _
-                                                 strOldNodeText, _
+                                                 mSelectedReportName, _
                                                  strNewNodeText)
 
                 '//////////////////////////////////////////
