@@ -299,9 +299,9 @@ Public Class frmEditTcfColumn
                         txtFieldTitle1.Text = .Title1
                         txtFieldTitle2.Text = .Title2
                         If .TextType = "N" Then
-                            ' Numeric columns keep CalMethod up to 5 here (index 6); larger values
+                            ' Numeric columns keep CalMethod up to 6 here (index 7); larger values
                             ' fall back to index 1. For example, CalMethod 2 shows as index 3.
-                            If .CalMethod + 1 > 6 Then
+                            If .CalMethod + 1 > 7 Then
                                 cmbFieldCalMethod.SelectedIndex = 1
                             Else
                                 cmbFieldCalMethod.SelectedIndex = .CalMethod + 1
@@ -452,7 +452,11 @@ Public Class frmEditTcfColumn
 
             txtFieldTitle1.Text = tmplvItem.SubItems(2).Text
             txtFieldTitle2.Text = tmplvItem.SubItems(3).Text
-            cmbFieldCalMethod.SelectedIndex = Val(tmplvItem.SubItems(4).Text) + 1
+            If Val(tmplvItem.SubItems(4).Text) + 1 > cmbFieldCalMethod.Items.Count - 1 Then
+                cmbFieldCalMethod.SelectedIndex = 1
+            Else
+                cmbFieldCalMethod.SelectedIndex = Val(tmplvItem.SubItems(4).Text) + 1
+            End If
             txtFieldWidth.Text = tmplvItem.SubItems(5).Text
             txtFormatStyle.Text = tmplvItem.SubItems(6).Text
 
