@@ -111,10 +111,12 @@ Public Class frmSelectFormat
                 .Items.Item(4).Selected = True
             End If
         End With
-        ' Setting these raises the CheckedChanged handlers, which build the first format code. So
-        ' list items and mDataType must already be in place.
+        ' Setting these may raise the CheckedChanged handlers. The format code is also built
+        ' directly below, since no event fires when a box is already checked. So list items and
+        ' mDataType must already be in place.
         chkDate.Checked = True
         chkTime.Checked = True
+        mklblDateTimeFormat()
 
     End Sub
     ''' <summary>
