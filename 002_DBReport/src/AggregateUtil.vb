@@ -561,12 +561,11 @@ Public Class AggregateUtil
                                     ' #N.R. marks therefore counts as blank.
                                     tmpDtaRow(iColumn) = aColumnReplaceBlankDef(iColumn).NotAvailableDataMark
                                 Case Else
-                                    NotAvailableDataAvailability = True  '중요사항 : 숫자가아니면 빈행이 아니다.
+                                    If iColumn > 0 Then NotAvailableDataAvailability = True  '중요사항 : 숫자가아니면 빈행이 아니다.
                             End Select
                         End If
                     Else
                         NotAvailableDataAvailability = True  '중요사항 : 숫자값이 있으면 빈행이 아니다.
-                        Exit For
                     End If
                 Next
                 ' A blank row is deleted unless bDisplayNotAvailableDataRow is set. Rows already
