@@ -380,10 +380,14 @@ Public Class DBReportInfoUtil
                             tmpSelectCommand = tmpSelectCommand & "Select * "
                         End If
 
-                        If tmpIsNoFieldNameDelimiter Then
-                            tmpSelectCommand = tmpSelectCommand & "From " & .SelectFromStr
+                        If .IsNoTableNameDelimiter Then
+                            tmpSelectCommand = tmpSelectCommand & "From " & .SelectFromStr & " "
                         Else
                             tmpSelectCommand = tmpSelectCommand & "From " & "[" & .SelectFromStr & "] "
+                        End If
+
+                        If .SelectWhereStr.Length > 0 Then
+                            tmpSelectCommand = tmpSelectCommand & "Where " & .SelectWhereStr & " "
                         End If
 
                         'SortKey
@@ -409,10 +413,6 @@ Public Class DBReportInfoUtil
 
                         If .SelectGroupOnStr.Length > 0 Then
                             tmpSelectCommand = tmpSelectCommand & "Group On " & .SelectGroupOnStr & " "
-                        End If
-
-                        If .SelectWhereStr.Length > 0 Then
-                            tmpSelectCommand = tmpSelectCommand & "Where " & .SelectWhereStr & " "
                         End If
 
                         tmpSelectCommand = tmpSelectCommand & ";"
@@ -470,6 +470,7 @@ Public Class DBReportInfoUtil
                         MsgBox("The database connection cannot be created!" & vbCrLf & "Please check your database.", vbCritical, Application.ProductName)
                         Exit Function
                     End If
+                    Me.RawDataConn.Close()
                     Me.RawDataConn = tmpConn
                 End If
 
@@ -951,6 +952,11 @@ Public Class DBReportInfoUtil
             st = Now
             tmpOleDbDataAdapter = Me.CreateDataAdapter(tmpReport, tmpConn)
             DataString = DataString & vbCrLf & "CreateDataAdapter(): " & DateDiff(DateInterval.Second, st, Now)
+            If tmpOleDbDataAdapter Is Nothing Then
+                tmpConn.Close()
+                PrepareDataSource = False
+                Exit Function
+            End If
 
             'Fill DataTable
             st = Now
@@ -968,6 +974,7 @@ Public Class DBReportInfoUtil
                 tmpDataTable.DefaultView.AllowNew = True
             End If
 
+            If Me.RawDataConn IsNot Nothing Then Me.RawDataConn.Close()
             Me.RawDataConn = tmpConn
             Me.RawDataAdapter = tmpOleDbDataAdapter
             Me.RawDataTable = tmpDataTable

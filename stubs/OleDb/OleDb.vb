@@ -36,6 +36,14 @@ Namespace Global.System.Data.OleDb
             mConn.Open()
         End Sub
 
+        Public Sub Close()
+            mConn.Close()
+        End Sub
+
+        Public Sub Dispose()
+            mConn.Dispose()
+        End Sub
+
         ''' <summary>
         ''' Tables (TABLE_NAME, TABLE_TYPE; restrictions: table name, type) and Columns (TABLE_NAME, COLUMN_NAME,
         ''' ORDINAL_POSITION, DATA_TYPE as an OLE DB type number; restriction: table name).
