@@ -41,6 +41,10 @@ Module DBReportRuntimeUtil
     End If
 
 FuncExit:
+    If Not tmpConn Is Nothing Then
+      tmpConn.Close()
+      tmpConn.Dispose()
+    End If
     IsGroupNameExistInRpl = bIsGroupNameExistInRpl
   End Function
 
