@@ -55,14 +55,18 @@ Public Module DBReportUtil
         Dim bHasGroups As Boolean = False
 
         tmpConn = OleDBDNetUtil.OpenMDBOleDbConnection(tmpRplFilePath, "", "")
-        Dim tmpSQL As String = Space(0)
-        tmpSQL = "Select * From [Groups]"
-        tmpDataTable = OleDBDNetUtil.OpenMDBOleDbDataTable(tmpConn, "TEXT", tmpSQL, Nothing, Nothing)
-        If Not tmpDataTable Is Nothing Then
-            If tmpDataTable.Rows.Count > 0 Then
-                bHasGroups = True
+        Try
+            Dim tmpSQL As String = Space(0)
+            tmpSQL = "Select * From [Groups]"
+            tmpDataTable = OleDBDNetUtil.OpenMDBOleDbDataTable(tmpConn, "TEXT", tmpSQL, Nothing, Nothing)
+            If Not tmpDataTable Is Nothing Then
+                If tmpDataTable.Rows.Count > 0 Then
+                    bHasGroups = True
+                End If
             End If
-        End If
+        Finally
+            If Not tmpConn Is Nothing Then tmpConn.Dispose()
+        End Try
         DoesHaveGroupsInRpl = bHasGroups
     End Function
 
