@@ -69,9 +69,13 @@ Module DataGridUtil
                         .Format = tmpDateTimeColumnFormat
                         .Width = 160
                     Else
-                        ' Width takes the column's character limit as pixels, e.g. MaxLength 20
-                        ' gives a 20-pixel column. MaxLength is -1 when the column has no limit.
-                        .Width = mDataColumn.MaxLength
+                        ' Width is the pixel width of MaxLength characters in the grid's font.
+                        ' MaxLength is -1 when the column has no limit.
+                        If mDataColumn.MaxLength > 0 Then
+                            .Width = TextRenderer.MeasureText(New String("0"c, mDataColumn.MaxLength), tmpDataGrid.Font).Width
+                        Else
+                            .Width = mDataColumn.MaxLength
+                        End If
                     End If
                 End With
                 .GridColumnStyles.Add(mDataGridTextBoxColumn)
@@ -147,6 +151,8 @@ Module DataGridUtil
                         If mDataColumn.DataType Is System.Type.GetType("System.DateTime") Then
                             .Format = tmpDateTimeColumnFormat
                             .Width = 160
+                        ElseIf mDataColumn.MaxLength > 0 Then
+                            .Width = TextRenderer.MeasureText(New String("0"c, mDataColumn.MaxLength), tmpDataGrid.Font).Width
                         Else
                             .Width = mDataColumn.MaxLength
                         End If
@@ -170,6 +176,8 @@ Module DataGridUtil
                             If mDataColumn.DataType Is System.Type.GetType("System.DateTime") Then
                                 .Format = tmpDateTimeColumnFormat
                                 .Width = 160
+                            ElseIf mDataColumn.MaxLength > 0 Then
+                                .Width = TextRenderer.MeasureText(New String("0"c, mDataColumn.MaxLength), tmpDataGrid.Font).Width
                             Else
                                 .Width = mDataColumn.MaxLength
                             End If
