@@ -9,8 +9,8 @@ Public Class DateTimeUtil
 
         Public Value As Double = 0
         ''' <summary>
-        ''' RoundDateTime and IsDateTimeOnInterval match Unit against the constants below with exact
-        ''' spelling and case; the abbreviations and other casings are accepted only by GetUnitID.
+        ''' Every method reads Unit through GetUnitID, which takes the constants below, their
+        ''' abbreviations and any casing.
         ''' </summary>
         Public Unit As String = ""
 
@@ -244,35 +244,35 @@ Public Class DateTimeUtil
 
 
             ' Build the truncated date, dropping the fields smaller than the unit
-            Select Case Unit
+            Select Case GetUnitID()
 
-                Case UnitSecond
+                Case "s"
                     dtResult = New Date( _
                             iYear, iMonth, iDay, iHour, iMinute, iSecond _
                         )
 
-                Case UnitMinute
+                Case "n"
                     dtResult = New Date( _
                             iYear, iMonth, iDay, iHour, iMinute, 0 _
                         )
-                Case UnitHour
+                Case "h"
                     dtResult = New Date( _
                             iYear, iMonth, iDay, iHour, 0, 0 _
                         )
-                Case UnitDay
+                Case "d"
                     dtResult = New Date( _
                             iYear, iMonth, iDay, 0, 0, 0 _
                         )
-                Case UnitMonth
+                Case "m"
                     dtResult = New Date( _
                             iYear, iMonth, 1, 0, 0, 0 _
                         )
-                Case UnitYear
+                Case "yyyy"
                     dtResult = New Date( _
                             iYear, 1, 1, 0, 0, 0 _
                         )
 
-                ' A Unit spelled other than the constants keeps the time to the second and is
+                ' A Unit that GetUnitID does not know keeps the time to the second and is
                 ' never rounded up.
                 Case Else
                     dtResult = New Date( _
@@ -288,31 +288,31 @@ Public Class DateTimeUtil
                 bApplyRounding = False
                 ' Second has no case here, so it is only truncated. Rounding up happens when any
                 ' field below the unit is nonzero, so Unit Hour at 10:00:30 becomes 11:00.
-                Select Case Unit
+                Select Case GetUnitID()
 
-                    Case UnitYear
+                    Case "yyyy"
                         If iMonth > 1 Then bApplyRounding = True
                         If iDay > 1 Then bApplyRounding = True
                         If iHour > 0 Then bApplyRounding = True
                         If iMinute > 0 Then bApplyRounding = True
                         If iSecond > 0 Then bApplyRounding = True
 
-                    Case UnitMonth
+                    Case "m"
                         If iDay > 1 Then bApplyRounding = True
                         If iHour > 0 Then bApplyRounding = True
                         If iMinute > 0 Then bApplyRounding = True
                         If iSecond > 0 Then bApplyRounding = True
 
-                    Case UnitDay
+                    Case "d"
                         If iHour > 0 Then bApplyRounding = True
                         If iMinute > 0 Then bApplyRounding = True
                         If iSecond > 0 Then bApplyRounding = True
 
-                    Case UnitHour
+                    Case "h"
                         If iMinute > 0 Then bApplyRounding = True
                         If iSecond > 0 Then bApplyRounding = True
 
-                    Case UnitMinute
+                    Case "n"
                         If iSecond > 0 Then bApplyRounding = True
 
                 End Select
@@ -381,9 +381,9 @@ Public Class DateTimeUtil
             ' Milliseconds are not read, so a time such as 10:00:00.7 is treated as second 0.
             iSecond = tmpDateTime.Second
 
-            Select Case Me.Unit
+            Select Case Me.GetUnitID
 
-                Case UnitYear
+                Case "yyyy"
 
                     dSmallestValue = iYear
                     If iMonth > 1 Or iDay > 1 Or iHour > 0 Or iMinute > 0 Or iSecond > 0 Then
@@ -391,7 +391,7 @@ Public Class DateTimeUtil
                         Exit Function
                     End If
 
-                Case UnitMonth
+                Case "m"
 
                     dSmallestValue = iMonth
                     If iDay > 1 Or iHour > 0 Or iMinute > 0 Or iSecond > 0 Then
@@ -399,7 +399,7 @@ Public Class DateTimeUtil
                         Exit Function
                     End If
 
-                Case UnitDay
+                Case "d"
 
                     dSmallestValue = iDay
                     If iHour > 0 Or iMinute > 0 Or iSecond > 0 Then
@@ -407,7 +407,7 @@ Public Class DateTimeUtil
                         Exit Function
                     End If
 
-                Case UnitHour
+                Case "h"
 
                     dSmallestValue = iHour
                     If iMinute > 0 Or iSecond > 0 Then
@@ -415,7 +415,7 @@ Public Class DateTimeUtil
                         Exit Function
                     End If
 
-                Case UnitMinute
+                Case "n"
 
                     dSmallestValue = iMinute
                     If iSecond > 0 Then
@@ -423,7 +423,7 @@ Public Class DateTimeUtil
                         Exit Function
                     End If
 
-                Case UnitSecond
+                Case "s"
 
                     dSmallestValue = iSecond
                     If iSecond <> Int(iSecond) Then
