@@ -211,7 +211,7 @@ Public Class DrawUtil
                 pntStart = New PointF(pntOrigin.X - 0.5 * rectTextF.Height, pntOrigin.Y + 0.5 * rectTextF.Width)
                 bRotate = True
             Case Else
-                pntStart = New PointF(pntOrigin.X - 0.5 * rectTextF.Height, pntOrigin.Y - 0.5 * rectTextF.Width)
+                pntStart = New PointF(pntOrigin.X - 0.5 * rectTextF.Width, pntOrigin.Y - 0.5 * rectTextF.Height)
                 bRotate = False
         End Select
 
