@@ -106,12 +106,18 @@ Public Class ExportCSVUtil
                 For k = 0 To nCols - 1
                     Application.DoEvents()
                     DataVal = RowData.Item(k).ToString()
+                    Dim bQuoteVal As Boolean = (DataVal.IndexOfAny(New Char() {","c, Chr(34), vbCr(0), vbLf(0)}) >= 0)
+                    DataVal = DataVal.Replace(DataColumnName, DataColumnName & DataColumnName)
                     If ReportType = "TEXT" Then
                         ' A column whose type is empty or "TEXT" is wrapped in quotes and any
-                        ' other type is written as is. For example, "abc" and 12 become "abc",12.
+                        ' other type is written as is unless it holds a comma, quote or line
+                        ' break. For example, "abc" and 12 become "abc",12.
                         If ((aColType(k) = "") Or (UCase$(aColType(k)) = "TEXT")) Then
-                            DataVal = DataColumnName & DataVal & DataColumnName
+                            bQuoteVal = True
                         End If
+                    End If
+                    If bQuoteVal Then
+                        DataVal = DataColumnName & DataVal & DataColumnName
                     End If
                     If Len(DataContent) > 0 Then
                         DataContent = DataContent & "," & DataVal
