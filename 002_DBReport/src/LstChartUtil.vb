@@ -556,6 +556,7 @@ Partial Public Module LstChartUtil
             For Each drThis In Me.DataTable.Rows
                 If Me.IsADisabledRow(drThis) Then Continue For
                 For i_i = 0 To Me.aDataSeriesYInfo_l - 1
+                    If Not Me.aDataSeriesYInfo(i_i).IsEnabled Then Continue For
                     colName = Me.aDataSeriesYInfo(i_i).DataColumnName
                     ' Null cells are skipped, so a series with gaps does not pull the range toward
                     ' zero.
@@ -822,7 +823,7 @@ Partial Public Module LstChartUtil
         Public Function IsADisabledRow(ByRef tmpDataRow As DataRow) As Boolean
             Dim bDisabled As Boolean = False
             If Len(Me.DisableColumnName) > 0 AndAlso Me.DataTable.Columns(Me.DisableColumnName) IsNot Nothing Then
-                If UCase(Trim(tmpDataRow(Me.DisableColumnName))) = "TRUE" Or UCase(Trim(tmpDataRow(Me.DisableColumnName))) = "Y" Then
+                If Not IsDBNull(tmpDataRow(Me.DisableColumnName)) AndAlso (UCase(Trim(tmpDataRow(Me.DisableColumnName))) = "TRUE" Or UCase(Trim(tmpDataRow(Me.DisableColumnName))) = "Y") Then
                     bDisabled = True
                 End If
             End If
@@ -836,7 +837,7 @@ Partial Public Module LstChartUtil
         Public Function IsADisabledRowView(ByRef tmpDataRowView As DataRowView) As Boolean
             Dim bDisabled As Boolean = False
             If Len(Me.DisableColumnName) > 0 AndAlso Me.DataTable.Columns(Me.DisableColumnName) IsNot Nothing Then
-                If UCase(Trim(tmpDataRowView(Me.DisableColumnName))) = "TRUE" Or UCase(Trim(tmpDataRowView(Me.DisableColumnName))) = "Y" Then
+                If Not IsDBNull(tmpDataRowView(Me.DisableColumnName)) AndAlso (UCase(Trim(tmpDataRowView(Me.DisableColumnName))) = "TRUE" Or UCase(Trim(tmpDataRowView(Me.DisableColumnName))) = "Y") Then
                     bDisabled = True
                 End If
             End If
@@ -1218,6 +1219,7 @@ Partial Public Module LstChartUtil
             ' tall as rectTop.
             tmpDrawRect = New Rectangle(.rectAxis.Left, .rectTop.Top, CInt(.rectTop.Width * 0.1), .rectTop.Height)
             tmpGraphics.DrawImage(tmpLogo, tmpDrawRect)
+            tmpLogo.Dispose()
 
             tmpy = .rectTop.Top
 
@@ -1293,6 +1295,7 @@ Partial Public Module LstChartUtil
             'draw frame line
             tmpGraphics.DrawLine(p, .rectAxis.Left, .rectAxis.Bottom, .rectAxis.Right, .rectAxis.Bottom)
             tmpGraphics.DrawLine(p, .rectAxis.Left, .rectAxis.Top, .rectAxis.Right, .rectAxis.Top)
+            p.Dispose()
 
             Dim bIsMajorTick As Boolean
             Dim tmpDataThis As Double
@@ -1323,6 +1326,7 @@ Partial Public Module LstChartUtil
 
 
                         tmpGraphics.DrawLine(p, ptP1, ptT1)
+                        p.Dispose()
 
                         If Len(tmpTextThis) > 0 Then
                             ' For a positive angle, the origin moves to the tick and half a text
@@ -1349,6 +1353,7 @@ Partial Public Module LstChartUtil
                         p.Width = p.Width * 0.5
                         p.DashStyle = Drawing2D.DashStyle.Solid
                         tmpGraphics.DrawLine(p, ptP1, ptT1)
+                        p.Dispose()
                     End If
                 Next            'i = 0 To .aTickInfo_l - 1
             End If
@@ -1382,12 +1387,13 @@ Partial Public Module LstChartUtil
 
         With tmpLstChartInfo
             'Draw AXIS Y
-            p = CType(.AxisX.Pen.Clone, Pen)
-            p.Width = .AxisX.Pen.Width
+            p = CType(.AxisY.Pen.Clone, Pen)
+            p.Width = .AxisY.Pen.Width
 
             'draw frame line
             tmpGraphics.DrawLine(p, .rectAxis.Left, .rectAxis.Bottom, .rectAxis.Left, .rectAxis.Top)
             tmpGraphics.DrawLine(p, .rectAxis.Right, .rectAxis.Bottom, .rectAxis.Right, .rectAxis.Top)
+            p.Dispose()
 
             Dim bIstMajorTick As Boolean
             Dim tmpDataThis As Double
@@ -1416,6 +1422,7 @@ Partial Public Module LstChartUtil
                         End If
 
                         tmpGraphics.DrawLine(p, ptP1, ptT1)
+                        p.Dispose()
 
                         If Len(tmpTextThis) > 0 Then
                             If .AxisY.TickLabel.Angle > 0 Then 'calc data point label
@@ -1442,6 +1449,7 @@ Partial Public Module LstChartUtil
                         p.Width = p.Width * 0.5
                         p.DashStyle = Drawing2D.DashStyle.Solid
                         tmpGraphics.DrawLine(p, ptP1, ptT1)
+                        p.Dispose()
                     End If
                 Next
             End If
@@ -1570,16 +1578,16 @@ Partial Public Module LstChartUtil
             Select Case .ShapeID
                 Case DrawUtil.DataSymbolShapeID.Circle
                     If .bFill Then tmpGraphics.FillEllipse(.Brush, rect)
-                    ' With bBolder the box is first filled white and then outlined, so the outline
-                    ' sits on a clean background.
+                    ' With bBolder an unfilled symbol is first filled white and then outlined, so
+                    ' the outline sits on a clean background.
                     If .bBolder Then
-                        tmpGraphics.FillRectangle(tmpbrush, rect)
+                        If Not .bFill Then tmpGraphics.FillEllipse(tmpbrush, rect)
                         tmpGraphics.DrawEllipse(.Pen, rect)
                     End If
                 Case DrawUtil.DataSymbolShapeID.Square
                     If .bFill Then tmpGraphics.FillRectangle(.Brush, rect)
                     If .bBolder Then
-                        tmpGraphics.FillRectangle(tmpbrush, rect)
+                        If Not .bFill Then tmpGraphics.FillRectangle(tmpbrush, rect)
                         tmpGraphics.DrawRectangle(.Pen, rect)
                     End If
 
@@ -1797,7 +1805,7 @@ Partial Public Module LstChartUtil
 
             If Len(.Remark.Caption.Text) > 0 Then
                 tmpsizef = tmpGraphics.MeasureString(.Remark.Caption.Text, .Remark.Caption.Font)
-                If .rectLegend.Width >= tmpsizef.Width Then
+                If .rectRemark.Width >= tmpsizef.Width Then
                     ' When the caption is centered, it is centered within rectRemark.
                     tmpX = .rectRemark.Left + 0.5 * (.rectRemark.Width - tmpsizef.Width)
                 Else
