@@ -85,7 +85,7 @@ Public Class MLDNetUtil
                 Else
                     Try
                         ' An invalid culture name leaves mCultureInfo Nothing, so the current
-                        ' culture is used below. IsError stays True, so no resources are opened.
+                        ' culture is used below. The resources are still opened for it.
                         mCultureInfo = New Globalization.CultureInfo(mTargetCultureInfoStr)
                     Catch mException
                         IsError = False
@@ -114,7 +114,7 @@ Public Class MLDNetUtil
         End If
 
         ' A neutral culture such as "zh" cannot be assigned to CurrentCulture. The neutral branch
-        ' sets IsError, so no resources are opened.
+        ' reports an error, but the resources are still opened.
         If Not mCultureInfo.IsNeutralCulture Then
             Try
                 System.Threading.Thread.CurrentThread.CurrentCulture = mCultureInfo
@@ -169,24 +169,25 @@ Public Class MLDNetUtil
         mResourceSetMLText = Nothing
         mResourceSetMLMsgBox = Nothing
 
-        ' Any earlier culture error leaves all four resource fields Nothing. Later MLText and
-        ' MLMsgBox calls then fail with NullReferenceException.
+        ' An earlier culture error has already been reported, and the resources are opened for
+        ' the fallback culture.
+        IsError = False
         If Not IsError Then
             ' "." loads resources embedded in this assembly. Any other value is a directory
             ' holding loose .resources files.
             If tmpResourceDir = "." Then
                 mRMMLText = OpenResourceManagerForAP(tmpMLTextResourceBaseName)
-                mRMMLMsgBox = OpenResourceManagerForAP(tmpMLMsgBoxResourceBaseName)
+                If Not IsError Then mRMMLMsgBox = OpenResourceManagerForAP(tmpMLMsgBoxResourceBaseName)
             Else
                 mRMMLText = OpenResourceManagerForWeb(tmpMLTextResourceBaseName, tmpResourceDir)
-                mRMMLMsgBox = OpenResourceManagerForWeb(tmpMLMsgBoxResourceBaseName, tmpResourceDir)
+                If Not IsError Then mRMMLMsgBox = OpenResourceManagerForWeb(tmpMLMsgBoxResourceBaseName, tmpResourceDir)
             End If
         End If
-        ' Each Open* function clears IsError on entry, so after each pair of calls only the second
-        ' call's outcome is reflected.
+        ' Each Open* function clears IsError on entry, so the second call of each pair runs only
+        ' when the first succeeded.
         If Not IsError Then
             mResourceSetMLText = OpenResourceSet(mRMMLText, mCultureInfo)
-            mResourceSetMLMsgBox = OpenResourceSet(mRMMLMsgBox, mCultureInfo)
+            If Not IsError Then mResourceSetMLMsgBox = OpenResourceSet(mRMMLMsgBox, mCultureInfo)
         End If
 
 
@@ -196,11 +197,15 @@ Public Class MLDNetUtil
     ''Nothing
     Public Shared Sub MLClose()
         ''Step1--Close ResourceSet
+        If mResourceSetMLText IsNot Nothing Then mResourceSetMLText.Close()
         mResourceSetMLText = Nothing
         ' After this, MLText and MLMsgBox cannot be used until MLInit runs again.
+        If mResourceSetMLMsgBox IsNot Nothing Then mResourceSetMLMsgBox.Close()
         mResourceSetMLMsgBox = Nothing
         ''Step2--Clear ResourceMaanger
+        If mRMMLText IsNot Nothing Then mRMMLText.ReleaseAllResources()
         mRMMLText = Nothing
+        If mRMMLMsgBox IsNot Nothing Then mRMMLMsgBox.ReleaseAllResources()
         mRMMLMsgBox = Nothing
     End Sub
     ''1.取出多國語字串函式
