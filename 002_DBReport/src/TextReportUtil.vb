@@ -180,6 +180,7 @@ Public Class TextReportUtil
             Call DrawPageBody(tmpGraphics)
             Call DrawPageBottom(tmpGraphics)
 
+            mypen.Dispose()
         End Sub
         Public Sub DrawPageTop(ByVal tmpGraphics As System.Drawing.Graphics)
             ' 在page top 處畫 title1, title2
@@ -265,7 +266,7 @@ Public Class TextReportUtil
                   ).TextReportDef.CurRowIndexInReportDataTable _
                   >=
                   DBReportRuntimeGlobal.gDBReportInfo.aReport(DBReportRuntimeGlobal.gDBReportInfo.CurReportIndex _
-                  ).TextReportDef.TextReportDataTable.Rows.Count - 1 Then
+                  ).TextReportDef.TextReportDataTable.Rows.Count - 1 AndAlso Not IsNothing(tmpTextReportDef.aColumnDef) Then
                 tmpStartPointOfEndLine = New Point(tmpRectPageBody.Left,
                                                    tmpRectPageBody.Top + tmpOffsetY)
                 ' The line runs from the body's left edge to the right edge of the last column, so
@@ -275,6 +276,7 @@ Public Class TextReportUtil
                                                  tmpRectPageBody.Top + tmpOffsetY)
                 tmpGraphics.DrawLine(tmpPenDefault, tmpStartPointOfEndLine, tmpEndPointOfEndLine)
             End If
+            tmpPenDefault.Dispose()
         End Sub
         Public Sub DrawPageBottom(ByVal tmpGraphics As System.Drawing.Graphics)
             Dim tmpLabel As New DrawUtil.Label
@@ -501,6 +503,7 @@ Public Class TextReportUtil
 
             ' 改正 tmpYOffset
             tmpOffsetY = tmpOffsetY + tmpMaxOffsetY
+            tmpPenDefault.Dispose()
 
         End Sub
         Public Sub DrawEvaluationMark(ByVal tmpGraphics As System.Drawing.Graphics,
