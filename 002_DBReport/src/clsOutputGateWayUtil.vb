@@ -7,9 +7,10 @@ Public Class clsOutputGateWayUtil
 ''複合式訊息輸出函式
     Public Shared Function Output(ByVal tmpMessage As String, ByVal tmpMsgBoxStyle As MsgBoxStyle, ByVal tmpTitle As String, Optional ByVal tmpSpecTargetUrl As String = "") As Boolean
 
-        ' MsgBoxResult is converted to Boolean, and every member of that enum is nonzero, so any
+        ' A No or Cancel button counts as a refusal and returns False; any other
         ' button returns True.
-        If MsgBox(tmpMessage, tmpMsgBoxStyle, tmpTitle) Then
+        Dim tmpResult As MsgBoxResult = MsgBox(tmpMessage, tmpMsgBoxStyle, tmpTitle)
+        If tmpResult <> MsgBoxResult.No AndAlso tmpResult <> MsgBoxResult.Cancel Then
             Return True
         Else
             Return False
