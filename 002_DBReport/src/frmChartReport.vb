@@ -143,19 +143,23 @@ Partial Public Class frmChartReport
 			
 			' Needs a non-zero client area, because the Bitmap constructor throws on a zero width
 			' or height.
+			gCanvas.Dispose()
 			Dim bmp As New Bitmap(Me.picChart.ClientRectangle.Width, Me.picChart.ClientRectangle.Height)
 			gCanvas = Graphics.FromImage(bmp)
 			With DBReportRuntimeGlobal.gDBReportInfo.aReport(DBReportRuntimeGlobal.gDBReportInfo.CurReportIndex).ChartReportDef
 				.DrawChart(DBReportRuntimeGlobal.gDBReportInfo.aReport(DBReportRuntimeGlobal.gDBReportInfo.CurReportIndex), Me.picChart, gCanvas)
 			End With
 			
+			gCanvas.Dispose()
+			Dim oldImage As Image = Me.picChart.Image
 			Me.picChart.Image = bmp
+			If oldImage IsNot Nothing Then oldImage.Dispose()
 			
 			Dim iDataPos As Integer
 			iDataPos = gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).ChartReportDef.Cursor.CursorPosition
 			
 			Dim iDataCount As Integer
-			iDataCount = gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).ChartReportDef.CurChartDataView.Count
+			If gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).ChartReportDef.CurChartDataView IsNot Nothing Then iDataCount = gDBReportInfo.aReport(gDBReportInfo.CurReportIndex).ChartReportDef.CurChartDataView.Count
 			
 			If iDataCount > 0 Then
 				' Shown 1-based, so position 0 of 12 reads "1/12".
@@ -327,6 +331,7 @@ Partial Public Class frmChartReport
 					.DrawChart(DBReportRuntimeGlobal.gDBReportInfo.aReport(DBReportRuntimeGlobal.gDBReportInfo.CurReportIndex), Me.picChart, gCanvas)					
 				End With
 			End With
+			gCanvas.Dispose()
 		End If
 		
 	End Sub
