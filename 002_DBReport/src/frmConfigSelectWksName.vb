@@ -29,7 +29,8 @@
         mWksName = Space(0)
         Dim strWksDir As String = Dir("..\Project\" & tmpProjName & "\cfg\*.", FileAttribute.Directory)
         Do While Len(strWksDir) <> 0
-            If (strWksDir <> ".") And (strWksDir <> "..") Then
+            If (strWksDir <> ".") And (strWksDir <> "..") AndAlso _
+               (GetAttr("..\Project\" & tmpProjName & "\cfg\" & strWksDir) And FileAttribute.Directory) = FileAttribute.Directory Then
                 Dim preCustomListItem As ListViewItem
                 preCustomListItem = lvWksList.Items.Add(strWksDir, 0)
             End If
@@ -39,6 +40,8 @@
         If lvWksList.Items.Count >= 1 Then
             lvWksList.Items(0).Selected = True
             lblWksName.Text = lvWksList.Items(0).Text
+        Else
+            lblWksName.Text = Space(0)
         End If
 
         ' Reset on every load so an earlier confirmation does not carry over.
