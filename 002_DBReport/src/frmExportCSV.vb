@@ -109,7 +109,11 @@ Imports System.Data.SqlDbType
 
         Dim bOK As Boolean
         ' The export uses the checkbox states directly, with the trimmed path.
-        bOK = ExportCSV.ExportToCSV(mFilePath, mCurReport, chkReportTitle1.Checked, chkReportTitle2.Checked, chkDataFieldName.Checked)
+        Try
+            bOK = ExportCSV.ExportToCSV(mFilePath, mCurReport, chkReportTitle1.Checked, chkReportTitle2.Checked, chkDataFieldName.Checked)
+        Catch ex As Exception
+            bOK = False
+        End Try
 
         If bOK Then
             MLMsgBox(MsgBoxStyle.Exclamation, "msgExportToCSVOK", Nothing)
@@ -141,7 +145,7 @@ Imports System.Data.SqlDbType
 
         If result = System.Windows.Forms.DialogResult.OK Then
             txtCSVFilePath.Text = SaveFileDialog.FileName
-            gExportToCSVSettings.InitDir = SaveFileDialog.InitialDirectory
+            gExportToCSVSettings.InitDir = Path.GetDirectoryName(SaveFileDialog.FileName)
         End If
 
         ' The save dialog may change the process working directory, so it is reset to gAppDir.
