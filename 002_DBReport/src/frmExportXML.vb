@@ -54,7 +54,7 @@ Public Class frmExportXML
 
         If result = System.Windows.Forms.DialogResult.OK Then
             txtXMLFilePath.Text = SaveFileDialog.FileName
-            gExportToCSVSettings.InitDir = SaveFileDialog.InitialDirectory
+            gExportToCSVSettings.InitDir = Path.GetDirectoryName(SaveFileDialog.FileName)
         End If
 
         ChDir(gAppDir)
@@ -90,7 +90,11 @@ Public Class frmExportXML
         End If
 
         Dim bOK As Boolean
-        bOK = ExportToXML(mCurReport.ReportDataTable, sTableName, mFilePath)
+        Try
+            bOK = ExportToXML(mCurReport.ReportDataTable, sTableName, mFilePath)
+        Catch ex As Exception
+            bOK = False
+        End Try
 
         If bOK Then
             MLMsgBox(MsgBoxStyle.Exclamation, "msgExportToXMLOK", Nothing)
@@ -154,11 +158,14 @@ Public Class frmExportXML
         End If
 
         Dim fs As New FileStream(tmpXMLFilePath, FileMode.Create)
+        Try
 
         ' True writes the hierarchy, so related child tables are written as well.
         tmpDataTable.WriteXml(fs, True)
             
-        fs.Close()
+        Finally
+            fs.Close()
+        End Try
 
         bResult = True
         Return bResult
