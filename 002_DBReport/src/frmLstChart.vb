@@ -198,7 +198,8 @@ Public Class frmLstChart
             .Document = mPD
 
             .ShowDialog()
-
+            .Dispose()
+            mPD.Dispose()
         End With
 
 
@@ -255,7 +256,7 @@ Public Class frmLstChart
         End If
 
         With Me.mLstChartInfo
-            .JALVANORSettingInfo.Cpk = CPK : .JALVANORSettingInfo.AVG = AVG : .JALVANORSettingInfo.SD = SD
+            CPK = .JALVANORSettingInfo.Cpk : AVG = .JALVANORSettingInfo.AVG : SD = .JALVANORSettingInfo.SD
             AVG25 = .JALVANORSettingInfo.AVG25 : SD25 = .JALVANORSettingInfo.SD25
         End With
 
@@ -273,6 +274,7 @@ Public Class frmLstChart
         ' Drawing on CreateGraphics is not retained. The next Paint redraws from mLstChartInfo.
         myGraphics = piclstchart.CreateGraphics
         Call LstChartUtil.DrawChart(piclstchart, myGraphics, Me.mLstChartInfo)
+        myGraphics.Dispose()
     End Sub
 
     Private Sub frmlstchart_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
@@ -304,7 +306,8 @@ Public Class frmLstChart
                 Dim myGraphics As Graphics
                 myGraphics = Me.piclstchart.CreateGraphics
 
-                Call LstChartUtil.DrawChart(Me.piclstchart, Me.piclstchart.CreateGraphics, Me.mLstChartInfo)
+                Call LstChartUtil.DrawChart(Me.piclstchart, myGraphics, Me.mLstChartInfo)
+                myGraphics.Dispose()
             End With
         Else
             Console.WriteLine("FirstTime -- cbxPageNo_SelectedIndexChanged")
@@ -397,6 +400,7 @@ Public Class frmLstChart
         With mLstChartInfo
             For k = 0 To .aDataSeriesYInfo_l - 1
                 With .aDataSeriesYInfo(k)
+                    If Not .aDataPoint Is Nothing Then
                     For i = 0 To UBound(.aDataPoint)
                         With .aDataPoint(i)
                             If e.X >= .RectF.Left And e.X <= .RectF.Right And e.Y >= .RectF.Top And e.Y <= .RectF.Bottom Then
@@ -425,6 +429,7 @@ Public Class frmLstChart
                             End If
                         End With
                     Next
+                    End If
                 End With
             Next
         End With
