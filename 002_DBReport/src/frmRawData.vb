@@ -24,6 +24,7 @@ Public Class frmRawData
             End If
 
             If .RawDataTable Is Nothing Then
+                DataGrid.DataSource = Nothing
                 DataGrid.CaptionText = Space(0)
             Else
                 DataGridUtil.DataGridLoadDataSource(Me, Me.DataGrid, .RawDataTable, "yyyy/MM/dd HH:mm:ss")
