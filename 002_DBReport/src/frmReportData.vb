@@ -245,6 +245,7 @@ Public Class frmReportData
 
         mGraphics = Me.CreateGraphics()
         mFontSizeF = mGraphics.MeasureString("W", Me.Font)
+        mGraphics.Dispose()
         If bExistsCaptionRow2 = True Then
             vHeaderHeight = CInt(Int(mFontSizeF.Height * 2))
         Else
