@@ -320,7 +320,7 @@ Partial Public Class frmRuntimeMain
                     End If
                 Next
                 cmbSelectReport.SelectedIndex = tmpSelectedReportIndex
-                lblSelectedReportName.Text = cmbSelectReport.SelectedText
+                lblSelectedReportName.Text = cmbSelectReport.Text
                 ' The fixed box takes the list's size, also as its minimum (Mono sizes it to its text).
                 txtSelectedReportName.TextBox.MinimumSize = cmbSelectReport.Size
                 txtSelectedReportName.Width = cmbSelectReport.Width
