@@ -143,7 +143,7 @@ Partial Public Class frmRuntimeMain
         Next tmpDBReportGroup
 
         tmpfrmComboBox.Width = CInt(tmpStringLenW)
-        Me.cmbSelectGroup.SelectedIndex = 0
+        If tmpfrmComboBox.Items.Count > 0 Then Me.cmbSelectGroup.SelectedIndex = 0
 
         tmpfrmComboBox = Nothing
 
