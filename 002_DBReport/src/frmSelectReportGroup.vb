@@ -48,6 +48,7 @@ Partial Public Class frmSelectReportGroup
         tmpSQLStmt = "Select * From [Groups]"
 
         tmpDt = OpenMDBOleDbDataTable(tmpConnDB, "TEXT", tmpSQLStmt, Nothing, Nothing)
+        If Not (tmpConnDB Is Nothing) Then tmpConnDB.Dispose()
         ' If no table comes back, the list stays empty.
         If Not (tmpDt Is Nothing) Then
             For Each tmpDr In tmpDt.Rows
