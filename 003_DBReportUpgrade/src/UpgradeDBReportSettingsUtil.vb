@@ -42,6 +42,7 @@ Module UpgradeDBReportSettingsUtil
         ' Starts True so the early Exit Function on a match returns True. A table of Nothing
         ' returns False.
         IsGroupNameExist = True
+        Try
         reportOleDbConn = OleDBDNetUtil.OpenMDBOleDbConnection(tmpDBFilePath, "", "")
         reportDatTable = OleDBDNetUtil.OpenMDBOleDbDataTable(reportOleDbConn, "TableName", "GROUPS", reportDatAdapter, reportCommandBulider)
         With reportDatTable
@@ -54,6 +55,9 @@ Module UpgradeDBReportSettingsUtil
             End If
         End With
         IsGroupNameExist = False
+        Finally
+            If Not reportOleDbConn Is Nothing Then reportOleDbConn.Close()
+        End Try
     End Function
     Public Function TransFile2DB(ByVal tmpCatFilePath As String, ByVal tmpDBFilePath As String, ByVal tmpGroupName As String) As Boolean
         Dim reportDataTable As New System.Data.DataTable
@@ -83,6 +87,7 @@ Module UpgradeDBReportSettingsUtil
         If System.IO.File.Exists(tmpDBFilePath) = False Then
             System.IO.File.Copy(strRegFilePath, tmpDBFilePath)
         End If
+        Try
         reportOleDbConn = OleDBDNetUtil.OpenMDBOleDbConnection(tmpDBFilePath, "", "")
         reportDataTable = OleDBDNetUtil.OpenMDBOleDbDataTable(reportOleDbConn, "TableName", "GROUPS", reportDataAdapter, reportCommandBulider)
         reportAccessDataTable = OleDBDNetUtil.OpenMDBOleDbDataTable(reportOleDbConn, "TableName", "REPORT", reportAccessDatAdapter)
@@ -130,6 +135,9 @@ Module UpgradeDBReportSettingsUtil
         End If
         TransFile2DBSuccess = True
         TransFile2DB = TransFile2DBSuccess
+        Finally
+            If Not reportOleDbConn Is Nothing Then reportOleDbConn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Parses an entry of the form "name,type,settingFile". The name is also used as the
