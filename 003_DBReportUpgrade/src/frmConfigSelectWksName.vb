@@ -23,13 +23,15 @@ Public Class frmConfigSelectWksName
         lvWksList.SmallImageList = ImageList
         lvWksList.Items.Clear()
         mWksName = Space(0)
+        lblWksName.Text = Space(0)
         tmpWorkStation = Dir("..\Project\" & tmpProjName & "\cfg\*.", FileAttribute.Directory)
         ' Dir returns an empty string when no entries remain, so a missing folder leaves the list
         ' empty.
         Do Until Len(tmpWorkStation) = 0
             ' With the Directory attribute, Dir also returns "." and "..", which are not
             ' workstations.
-            If Not tmpWorkStation = "." And Not tmpWorkStation = ".." Then
+            If (Not tmpWorkStation = "." And Not tmpWorkStation = "..") AndAlso _
+               (GetAttr("..\Project\" & tmpProjName & "\cfg\" & tmpWorkStation) And FileAttribute.Directory) = FileAttribute.Directory Then
                 tmpItem = lvWksList.Items.Add(tmpWorkStation, 0)
             End If
             tmpWorkStation = Dir()  ' Get next entry.
