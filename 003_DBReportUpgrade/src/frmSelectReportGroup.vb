@@ -35,6 +35,7 @@ Public Class frmSelectReportGroup
         lvGroupList.Items.Clear()
 
         tmpAdoConn = OpenMDBOleDbConnection(gDBReportConfigMdbFilePath, "", "")
+        Try
         tmpSelSQL = Space(0)
         tmpSelSQL = "Select * From [Groups]"
         tmpDataTable = OpenMDBOleDbDataTable(tmpAdoConn, "TEXT", tmpSelSQL, Nothing, Nothing)
@@ -47,6 +48,9 @@ Public Class frmSelectReportGroup
                 lvGroupList.Items.Add(tmpGroupName, 0)
             Next
         End If
+        Finally
+            If tmpAdoConn IsNot Nothing Then tmpAdoConn.Dispose()
+        End Try
 
         If lvGroupList.Items.Count > 0 Then    'There are Item(s) in the List
             lvGroupList.Items(0).Selected = True
