@@ -131,11 +131,13 @@ Public Class ConfigTests
         Dim tmpCurDir As String = Directory.GetCurrentDirectory()
         Directory.CreateDirectory(Path.Combine(tmpRoot, "Project/P1/cfg/W1"))
         Directory.CreateDirectory(Path.Combine(tmpRoot, "bin"))
+        File.WriteAllText(Path.Combine(tmpRoot, "Project/P1/cfg/notes"), "")
         Directory.SetCurrentDirectory(Path.Combine(tmpRoot, "bin"))
         Try
             Using tmpForm As New DBReportConfig.frmConfigSelectWksName
                 tmpForm.LoadFormObj("P1")
                 Assert.Equal("W1", tmpForm.lblWksName.Text)
+                Assert.Equal(1, tmpForm.lvWksList.Items.Count)
             End Using
         Finally
             Directory.SetCurrentDirectory(tmpCurDir)

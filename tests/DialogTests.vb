@@ -204,4 +204,20 @@ Public Class DialogTests
         Assert.Contains(":R1:", CStr(f.tvDBReport.SelectedNode.Tag))
     End Sub
 
+    <Fact>
+    Public Sub ReopenedDialogsKeepTheAccess2007TypeAndTheLastCalcMethod()
+        Dim r = NewReport("TEXT")
+        r.DataBaseInfo.dbDBType = "ACCESS2007"
+        Dim d As New Cfg.frmConfigDataSource
+        d.LoadFormObj(0, 0)
+        Assert.Equal("ACCESS2007", d.mDBType)
+
+        r.DBReportConfigTcf.aColumn = {New Cfg.DBReportConfigClassUtil.DBReportConfigColumnInfo With {.FieldName = "V", .TextType = "N", .CalMethod = 6}}
+        r.DBReportConfigTcf.RegressionDef.aColumnRegressDef = {New Cfg.AggregateUtil.ColumnRegressionDef}
+        r.DBReportConfigTcf.ReplaceBlankDef.aColumnReplaceBlankDef = {New Cfg.AggregateUtil.ColumnReplaceBlankDef}
+        Dim c As New Cfg.frmEditTcfColumn
+        c.LoadFormObj(0, 0, False, False, False, False, 0)
+        Assert.Equal(7, c.cmbFieldCalMethod.SelectedIndex)
+    End Sub
+
 End Class

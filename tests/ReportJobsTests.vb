@@ -131,6 +131,32 @@ Public Class ReportJobsTests
     End Sub
 
     <Fact>
+    Public Sub ABlankRowIsDroppedThoughItsTimeIsNotANumber()
+        Dim tmpTable As New DataTable
+        Dim tmpResult As DataTable = Nothing
+        Dim tmpCount As Long
+        tmpTable.Columns.Add("T", GetType(Date))
+        tmpTable.Columns.Add("V")
+        tmpTable.Rows.Add(#5/1/2024 1:00:00 AM#, "5")
+        tmpTable.Rows.Add(#5/1/2024 2:00:00 AM#, AggregateUtil.ReplaceBlankUtil.DefaultNotAvailableDataMark)
+        Dim tmpUtil As New AggregateUtil.ReplaceBlankUtil With {.bIsEnabled = True, .aColumnReplaceBlankDef = {New AggregateUtil.ColumnReplaceBlankDef, New AggregateUtil.ColumnReplaceBlankDef}}
+        Assert.True(tmpUtil.DoReplaceBlank(tmpTable, tmpResult, tmpCount))
+        Assert.Equal(1, tmpCount)
+    End Sub
+
+    <Fact>
+    Public Sub ACsvCellHoldingACommaOrAQuoteStaysOneCell()
+        Dim r As New DBReportInfoUtil.DBReportInfoReport With {.ReportType = "TEXT", .ReportDataTable = New DataTable}
+        Dim tmpPath As String = Path.GetTempFileName()
+        r.TextReportDef.aColumnDef = {New TextReportUtil.ReportColumnDef With {.TextType = "Numeric"}, New TextReportUtil.ReportColumnDef}
+        r.ReportDataTable.Columns.Add("V")
+        r.ReportDataTable.Columns.Add("Site")
+        r.ReportDataTable.Rows.Add("1,5", "A""B")
+        Assert.True(New ExportCSVUtil().ExportToCSV(tmpPath, r, False, False, False))
+        Assert.Equal("""1,5"",""A""""B""", File.ReadAllLines(tmpPath)(0))
+    End Sub
+
+    <Fact>
     Public Sub TheAccessFileBarQueriesTheFileChosenInItAsAPathUnderTheProject()
         Dim tmpChosenPath As String = Path.Combine(Path.GetTempPath(), "Project", "PJ", "Chosen.mdb")
         Dim tmpRelativePath As String = ""

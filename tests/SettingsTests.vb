@@ -136,4 +136,18 @@ Public Class SettingsTests
         Assert.Equal("SERVER1", tmpUtil.GetRealFilePath("SERVER1"))
     End Sub
 
+    <Fact>
+    Public Sub TextsAreReadWhenDBReportSetNamesANeutralLanguage()
+        Dim tmpPath As String = Path.GetTempFileName()
+        Dim tmpUICulture = Threading.Thread.CurrentThread.CurrentUICulture
+        File.WriteAllText(tmpPath, "[ML]" & vbCrLf & "TargetCultureInfo=zh")
+        MLDNetUtil.DisableMsgBox = MLDNetUtil.clsDisableMsgBox.Yes
+        Try
+            MLDNetUtil.MLInit("DBReportRuntime", tmpPath, "DBReportMLText", "DBReportMLMsgBox")
+            Assert.NotEmpty(MLDNetUtil.MLText("strVersion"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentUICulture = tmpUICulture
+        End Try
+    End Sub
+
 End Class
