@@ -181,19 +181,19 @@ Partial Public Class frmConfigGcf
     Sub EditDataSeries(ByVal tmpIsAddNew As Boolean)
         Dim tmpDBReportConfigUtil As New DBReportConfigUtil
         Dim EnableAggragation As Boolean = Me.chkEnableAggregation.Checked
-        Dim bAutoRegressionForNoRecord As Boolean
+        Dim bEnabledRegression As Boolean
         Dim tmpDataName As String, tmpColumnIndex As Integer
         Dim tmpListViewItem As ListViewItem
         Dim tmpAutoDisplayNameFlag As Boolean = True
 
-        bAutoRegressionForNoRecord = False
+        bEnabledRegression = False
         If tmpIsAddNew = True Then
             ' gfrmConfigDataSeries is one shared dialog. Its controls are read after ShowDialog
             ' returns, so nothing may reset it between closing and the copy below.
             With gfrmConfigDataSeries
                 .LoadFormObj(mGroupIndex, mReportIndex, True, _
                     tmpAutoDisplayNameFlag, _
-                    EnableAggragation, bAutoRegressionForNoRecord, _
+                    EnableAggragation, bEnabledRegression, _
                     -1, False, Me.lstDataSeries, Nothing)
                 .ShowDialog()
                 ' On cancel nothing changes. For a new series the row is created only after OK, so
@@ -219,12 +219,12 @@ Partial Public Class frmConfigGcf
             ' below. Only field 0 of the split is read here.
             tmpArray = Split(tmpListViewItem.SubItems(19).Tag, ":")
             If tmpArray(0) = 1 Then
-                bAutoRegressionForNoRecord = True
+                bEnabledRegression = True
             End If
             With gfrmConfigDataSeries
                 .LoadFormObj(mGroupIndex, mReportIndex, False, _
                     tmpAutoDisplayNameFlag, _
-                    EnableAggragation, bAutoRegressionForNoRecord, _
+                    EnableAggragation, bEnabledRegression, _
                     -1, False, Me.lstDataSeries, tmpListViewItem)
                 .ShowDialog()
                 If .mIsOK = False Then
