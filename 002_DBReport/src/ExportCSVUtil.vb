@@ -17,7 +17,7 @@ Public Class ExportCSVUtil
         Dim iCol As Integer, k As Integer
         Dim aColType() As String
         Dim nCols As Integer
-        Dim DataColumnName As String = Chr(34)
+        Dim QuoteMark As String = Chr(34)
         Dim MasterColumnName As String
         Dim FileContent As String
         Dim DataContent As String
@@ -46,8 +46,8 @@ Public Class ExportCSVUtil
             rowDetail = .ReportDataTable
             Select Case ReportType
                 Case "TEXT"
-                    CSVTitle1 = DataColumnName & .TextReportDef.Title1.Text & DataColumnName
-                    CSVTitle2 = DataColumnName & .TextReportDef.Title2.Text & DataColumnName
+                    CSVTitle1 = QuoteMark & .TextReportDef.Title1.Text & QuoteMark
+                    CSVTitle2 = QuoteMark & .TextReportDef.Title2.Text & QuoteMark
                     ' The array gets Length + 1 slots. It is filled only for TEXT reports and read
                     ' only when ReportType is "TEXT".
                     ReDim aColType(.TextReportDef.aColumnDef.Length)
@@ -56,7 +56,7 @@ Public Class ExportCSVUtil
                         ' DoEvents keeps the form responsive while a large report is built in
                         ' memory.
                         Application.DoEvents()
-                        Temp = DataColumnName & Trim$(aCol.Caption1.Text & " " & aCol.Caption2.Text) & DataColumnName
+                        Temp = QuoteMark & Trim$(aCol.Caption1.Text & " " & aCol.Caption2.Text) & QuoteMark
                         aColType(iCol) = aCol.TextType
                         If Len(MasterColumnName) > 0 Then
                             MasterColumnName = MasterColumnName & "," & Temp
@@ -66,8 +66,8 @@ Public Class ExportCSVUtil
                         iCol = iCol + 1
                     Next aCol
                 Case "CHART"
-                    CSVTitle1 = DataColumnName & .ChartReportDef.Title1.Text & DataColumnName
-                    CSVTitle2 = DataColumnName & .ChartReportDef.Title2.Text & DataColumnName
+                    CSVTitle1 = QuoteMark & .ChartReportDef.Title1.Text & QuoteMark
+                    CSVTitle2 = QuoteMark & .ChartReportDef.Title2.Text & QuoteMark
                     ReDim aColType(0 To .ChartReportDef.aDataSeriesDef.Length)
                     iCol = 0
                     ' The chart header starts with an unquoted DateTime, so every series name is
@@ -75,7 +75,7 @@ Public Class ExportCSVUtil
                     MasterColumnName = "DateTime"
                     For Each aColDef As ChartReport.DataSeriesDef In .ChartReportDef.aDataSeriesDef
                         Application.DoEvents()
-                        Temp = DataColumnName & Trim$(aColDef.DataColumnName) & DataColumnName
+                        Temp = QuoteMark & Trim$(aColDef.DataColumnName) & QuoteMark
                         If Len(MasterColumnName) > 0 Then
                             MasterColumnName = MasterColumnName & "," & Temp
                         Else
@@ -107,7 +107,7 @@ Public Class ExportCSVUtil
                     Application.DoEvents()
                     DataVal = RowData.Item(k).ToString()
                     Dim bQuoteVal As Boolean = (DataVal.IndexOfAny(New Char() {","c, Chr(34), vbCr(0), vbLf(0)}) >= 0)
-                    DataVal = DataVal.Replace(DataColumnName, DataColumnName & DataColumnName)
+                    DataVal = DataVal.Replace(QuoteMark, QuoteMark & QuoteMark)
                     If ReportType = "TEXT" Then
                         ' A column whose type is empty or "TEXT" is wrapped in quotes and any
                         ' other type is written as is unless it holds a comma, quote or line
@@ -117,7 +117,7 @@ Public Class ExportCSVUtil
                         End If
                     End If
                     If bQuoteVal Then
-                        DataVal = DataColumnName & DataVal & DataColumnName
+                        DataVal = QuoteMark & DataVal & QuoteMark
                     End If
                     If Len(DataContent) > 0 Then
                         DataContent = DataContent & "," & DataVal
