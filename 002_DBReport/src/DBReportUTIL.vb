@@ -79,7 +79,7 @@ Public Module DBReportUtil
     Public Function Transfer2RelativeFilePath(ByVal tmpFilePath As String, ByRef tmpProjectName As String, ByRef tmpRelativeFilePath As String) As Boolean
         Dim tmpString As String
         Dim FindBegin As Integer
-        Dim bTissuePath As Boolean = False
+        Dim bIsRelativePath As Boolean = False
 
         tmpString = "\Project\" & tmpProjectName & "\"
 
@@ -92,10 +92,10 @@ Public Module DBReportUtil
             If (FindBegin = 0) Then
             Else
                 tmpRelativeFilePath = ".." & Mid(tmpFilePath, FindBegin)
-                bTissuePath = True
+                bIsRelativePath = True
             End If
         End If
-        Return bTissuePath
+        Return bIsRelativePath
     End Function
 
     ''' <summary>
