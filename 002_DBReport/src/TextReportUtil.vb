@@ -168,7 +168,6 @@ Public Class TextReportUtil
         End Function
         Public Sub DrawPage(ByVal tmpDrawTarget As Object, ByVal tmpGraphics As System.Drawing.Graphics,
                             ByVal tmpVersionMode As Integer, tmpLanguage As Integer)
-            Dim mypen = New Pen(Color.Black, 1)
 
 
             ' The watermark is drawn first so that titles, captions and rows paint over it.
@@ -180,7 +179,6 @@ Public Class TextReportUtil
             Call DrawPageBody(tmpGraphics)
             Call DrawPageBottom(tmpGraphics)
 
-            mypen.Dispose()
         End Sub
         Public Sub DrawPageTop(ByVal tmpGraphics As System.Drawing.Graphics)
             ' 在page top 處畫 title1, title2
