@@ -344,7 +344,6 @@ Public Class DBReportInfoUtil
         ''' </summary>
         Public Function CreateDataAdapter(ByVal tmpReport As DBReportInfoUtil.DBReportInfoReport, ByVal tmpConn As System.Data.OleDb.OleDbConnection) As OleDbDataAdapter
             Dim tmpDataAdapter As New System.Data.OleDb.OleDbDataAdapter
-            Dim tmpIsNoFieldNameDelimiter As Boolean = tmpReport.DataSource.IsNoFieldNameDelimiter
             Dim SortKeyStr As String
             Dim tmpSelectCommand As String
 
