@@ -28,8 +28,8 @@ Public Class frmConfigSelectWksName
         ' Dir returns an empty string when no entries remain, so a missing folder leaves the list
         ' empty.
         Do Until Len(tmpWorkStation) = 0
-            ' With the Directory attribute, Dir also returns "." and "..", which are not
-            ' workstations.
+            ' With the Directory attribute, Dir also returns ".", ".." and plain files, which are
+            ' not workstations.
             If (Not tmpWorkStation = "." And Not tmpWorkStation = "..") AndAlso _
                (GetAttr("..\Project\" & tmpProjName & "\cfg\" & tmpWorkStation) And FileAttribute.Directory) = FileAttribute.Directory Then
                 tmpItem = lvWksList.Items.Add(tmpWorkStation, 0)
