@@ -68,14 +68,12 @@ Module DataGridUtil
                     If mDataColumn.DataType Is System.Type.GetType("System.DateTime") Then
                         .Format = tmpDateTimeColumnFormat
                         .Width = 160
-                    Else
+                    ElseIf mDataColumn.MaxLength > 0 Then
                         ' Width is the pixel width of MaxLength characters in the grid's font.
+                        .Width = TextRenderer.MeasureText(New String("0"c, mDataColumn.MaxLength), tmpDataGrid.Font).Width
+                    Else
                         ' MaxLength is -1 when the column has no limit.
-                        If mDataColumn.MaxLength > 0 Then
-                            .Width = TextRenderer.MeasureText(New String("0"c, mDataColumn.MaxLength), tmpDataGrid.Font).Width
-                        Else
-                            .Width = mDataColumn.MaxLength
-                        End If
+                        .Width = mDataColumn.MaxLength
                     End If
                 End With
                 .GridColumnStyles.Add(mDataGridTextBoxColumn)
