@@ -171,17 +171,14 @@ Public Class MLDNetUtil
 
         ' An earlier culture error has already been reported, and the resources are opened for
         ' the fallback culture.
-        IsError = False
-        If Not IsError Then
-            ' "." loads resources embedded in this assembly. Any other value is a directory
-            ' holding loose .resources files.
-            If tmpResourceDir = "." Then
-                mRMMLText = OpenResourceManagerForAP(tmpMLTextResourceBaseName)
-                If Not IsError Then mRMMLMsgBox = OpenResourceManagerForAP(tmpMLMsgBoxResourceBaseName)
-            Else
-                mRMMLText = OpenResourceManagerForWeb(tmpMLTextResourceBaseName, tmpResourceDir)
-                If Not IsError Then mRMMLMsgBox = OpenResourceManagerForWeb(tmpMLMsgBoxResourceBaseName, tmpResourceDir)
-            End If
+        ' "." loads resources embedded in this assembly. Any other value is a directory
+        ' holding loose .resources files.
+        If tmpResourceDir = "." Then
+            mRMMLText = OpenResourceManagerForAP(tmpMLTextResourceBaseName)
+            If Not IsError Then mRMMLMsgBox = OpenResourceManagerForAP(tmpMLMsgBoxResourceBaseName)
+        Else
+            mRMMLText = OpenResourceManagerForWeb(tmpMLTextResourceBaseName, tmpResourceDir)
+            If Not IsError Then mRMMLMsgBox = OpenResourceManagerForWeb(tmpMLMsgBoxResourceBaseName, tmpResourceDir)
         End If
         ' Each Open* function clears IsError on entry, so the second call of each pair runs only
         ' when the first succeeded.
