@@ -50,6 +50,21 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
+    Public Sub ASaveThatCannotWriteAReportFailsAndKeepsTheChangesToSave()
+        OpenNewRpl()
+        With DBReportConfig.DBReportRuntimeGlobal.gDBReportConfig
+            ' A Report table without the IsDisabled column takes no report.
+            DBReportConfig.OleDBDNetUtil.OpenMDBOleDbDataTable(.Conn, "TEXT", "DROP TABLE [Report]", Nothing, Nothing)
+            DBReportConfig.OleDBDNetUtil.OpenMDBOleDbDataTable(.Conn, "TEXT", "CREATE TABLE [Report] ([Seq] INT, [GroupName] TEXT, [ReportName] TEXT)", Nothing, Nothing)
+            .aGroup = {New DBReportConfig.DBReportConfigClassUtil.DBReportGroup With {.GroupName = "G1", .aDBReport = {NewReport("R1", "TEXT")}}}
+        End With
+        DBReportConfig.DBReportGlobal.gIsModified = True
+
+        Assert.False(New DBReportConfig.DBReportConfigUtil().SaveDBSetting2MDB())
+        Assert.True(DBReportConfig.DBReportGlobal.gIsModified)
+    End Sub
+
+    <Fact>
     Public Sub APastedReportGetsItsOwnPageSettingsAndTheSourcesLogin()
         OpenNewRpl()
         Dim tmpSource = NewReport("R1", "TEXT")

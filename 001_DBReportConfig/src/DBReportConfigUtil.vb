@@ -558,7 +558,7 @@ Public Class DBReportConfigUtil
         SaveDBSetting2MDB = False
         ' Both tables are emptied before anything is written, so afterwards they mirror memory,
         ' deleted groups and reports included. If either delete fails, nothing is written and
-        ' False is returned.
+        ' False is returned. A failed insert also returns False, with gIsModified still set.
         If Not DeletAllGroupsFromTable Then Exit Function
 
         If Not DeleteAllReportsFromTable Then Exit Function
@@ -577,7 +577,7 @@ Public Class DBReportConfigUtil
                 strGroupDsc = .aGroup(intGroupIndex).GroupDsc
 
                 ''''''''Append to Group
-                Call AppendOneGroup2Table(strGroupName, strGroupDsc, intGroupIndex)
+                If Not AppendOneGroup2Table(strGroupName, strGroupDsc, intGroupIndex) Then Exit Function
 
                 ''Get Report Setting
                 If tmpDBReportGroup.aDBReport Is Nothing Then
@@ -610,8 +610,8 @@ Public Class DBReportConfigUtil
                         End Select
 
                         ''Save to Configuration MDB Table
-                        AppendOneReport2Table(strGroupName, strReportName, strReportDsc, strReportType, _
-                                              strReportSetting, intReportIndex, flgIsDisable)
+                        If Not AppendOneReport2Table(strGroupName, strReportName, strReportDsc, strReportType, _
+                                              strReportSetting, intReportIndex, flgIsDisable) Then Exit Function
 
                         intReportIndex = intReportIndex + 1
                     Next
@@ -739,8 +739,8 @@ Public Class DBReportConfigUtil
                                              Replace(tmpGroupDsc, """", """""") & """)"
         tmpTable = OleDBDNetUtil.OpenMDBOleDbDataTable(DBReportRuntimeGlobal.gDBReportConfig.Conn, "TEXT", strSQL, Nothing, Nothing)
 
-        ' Success means the returned table holds exactly one row.
-        If tmpTable.Rows.Count = 1 Then
+        ' Success means the returned table holds exactly one row. A failed insert returns Nothing.
+        If Not tmpTable Is Nothing AndAlso tmpTable.Rows.Count = 1 Then
             AppendOneGroup2Table = True
         End If
     End Function
@@ -784,7 +784,7 @@ Public Class DBReportConfigUtil
 
         tmpTable = OleDBDNetUtil.OpenMDBOleDbDataTable(DBReportRuntimeGlobal.gDBReportConfig.Conn, "TEXT", strSQL, Nothing, Nothing)
 
-        If tmpTable.Rows.Count = 1 Then
+        If Not tmpTable Is Nothing AndAlso tmpTable.Rows.Count = 1 Then
             AppendOneReport2Table = True
         End If
 
