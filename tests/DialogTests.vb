@@ -220,4 +220,28 @@ Public Class DialogTests
         Assert.Equal(7, c.cmbFieldCalMethod.SelectedIndex)
     End Sub
 
+    <Fact>
+    Public Sub TheQueryDialogOnAMissingTableKeepsAFiltersRuntimeDefaultAndAddsTheDateTimeColumn()
+        Dim r = NewReport("TEXT")
+        Dim tmpPath As String = Path.GetTempFileName()
+        Cfg.OleDBDNetUtil.OpenMDBOleDbDataTable(Cfg.OleDBDNetUtil.OpenMDBOleDbConnection(tmpPath, "", ""), "TEXT", "CREATE TABLE [Readings] ([T] DATETIME, [V] DOUBLE)", Nothing, Nothing)
+        r.DataBaseInfo.dbDBType = "ACCESS"
+        r.DataBaseInfo.dbFilePath = tmpPath
+        r.DataBaseInfo.dbTableName = "Renamed"
+        r.QueryDateTimeFieldName = "T"
+        r.QueryaDataField = {New Cfg.QueryForFormUtil.QueryFieldDataDef With {.FieldName = "V", .FieldType = "N", .DataLength = 12, .RuntimeDefaultChecked = False}}
+        r.DBReportConfigTcf.aColumn = {New Cfg.DBReportConfigClassUtil.DBReportConfigColumnInfo With {.FieldName = "V", .TextType = "N"}}
+        r.DBReportConfigTcf.RegressionDef.aColumnRegressDef = {New Cfg.AggregateUtil.ColumnRegressionDef}
+        r.DBReportConfigTcf.ReplaceBlankDef.aColumnReplaceBlankDef = {New Cfg.AggregateUtil.ColumnReplaceBlankDef}
+
+        Dim q As New Cfg.frmConfigQuery
+        q.LoadFormObj(0, 0)
+        Assert.Equal(0, q.cmbQueryDataFieldName1.Items.Count)
+        Assert.False(q.chkFieldQueryRuntimeDefaultChecked1.Checked)
+        q.cmbQueryDateTimeFieldName.Text = "T"
+        q.SaveFormObj()
+        Assert.False(r.QueryaDataField(0).RuntimeDefaultChecked)
+        Assert.Equal({"V", "T"}, r.DBReportConfigTcf.aColumn.Select(Function(c) c.FieldName))
+    End Sub
+
 End Class

@@ -2145,13 +2145,13 @@ Public Class DBReportConfigUtil
         If Len(tmpDBInfo.dbTableName) = 0 Then Exit Function
 
         tmpDataTable = OleDBDNetUtil.GetOleDbTableSchema(tmpOleDbConn, tmpDBInfo.dbTableName)
-        If tmpDataTable Is Nothing Then Exit Function
+        If tmpDataTable Is Nothing OrElse tmpDataTable.Rows.Count = 0 Then Exit Function
 
         tmpFields = Nothing
         intI = 0
         For Each tmpDataRow In tmpDataTable.Rows
-            ' The array grows by one per schema row and keeps the schema order. A table with no
-            ' rows leaves tmpFields as Nothing while still returning True.
+            ' The array grows by one per schema row and keeps the schema order. A table that is not
+            ' found gives no rows and returns False above.
             ReDim Preserve tmpFields(intI)
             tmpFields(intI) = New DBReportConfigClassUtil.FieldInfo
             tmpFields(intI).FieldName = CStr(tmpDataRow("Column_Name"))

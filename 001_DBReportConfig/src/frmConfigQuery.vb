@@ -178,8 +178,7 @@ Public Class frmConfigQuery
                             End If
                         End If
                     End If
-                    ' This overwrites the True set above. Note that RefreshFormObj, called at the
-                    ' end of this method, checks the box again for every enabled filter.
+                    ' This overwrites the True set above.
                     Me.chkFieldQueryRuntimeDefaultChecked1.Checked = tmpQueryFieldDataDef.RuntimeDefaultChecked
                     tmpQueryFieldDataDef = Nothing
                 End If
@@ -482,8 +481,8 @@ Public Class frmConfigQuery
             End Select
             .QueryDateTimeInitValueMode = tmpInitValueStr
             tmpExist = False
-            ' Only TEXT reports get a date/time column. tmpExist becomes True only when aColumn is
-            ' missing or empty.
+            ' Only TEXT reports get a date/time column. tmpExist becomes True when aColumn is
+            ' missing or empty or holds no column of the date/time field.
             If UCase(.ReportType) = "TEXT" Then
 
                 If .DBReportConfigTcf.aColumn Is Nothing Then
@@ -492,6 +491,7 @@ Public Class frmConfigQuery
                     If (.DBReportConfigTcf.aColumn.Length = 0) Then
                         tmpExist = True
                     Else
+                        tmpExist = True
                         For Each tmpDBReportConfigColumnInfo In .DBReportConfigTcf.aColumn
                             If tmpDBReportConfigColumnInfo.FieldName = tmpField Then
                                 tmpExist = False
@@ -883,12 +883,11 @@ Public Class frmConfigQuery
         End If
 
         cmbQueryDataFieldName1.Items.Clear()
-        ' Enabling a filter here always checks its runtime-default box, whatever value was loaded
-        ' or chosen before.
+        ' An enabled filter keeps its runtime-default box as loaded or chosen; the filter's Click
+        ' handler checks it when the user turns the filter on.
         If Me.chkFieldQuery1.Checked = True Then
             Me.GroupBox7.Enabled = True
             mDBReportConfigUtil.ReadFields2ComboBox(Me.mGroupIndex, Me.mReportIndex, Me.cmbQueryDataFieldName1, "", "", "", "", "", "")
-            Me.chkFieldQueryRuntimeDefaultChecked1.Checked = True
         Else
             Me.GroupBox7.Enabled = False
             ' A disabled filter page is reset to its blank defaults: length 12, the new-value
@@ -905,7 +904,6 @@ Public Class frmConfigQuery
         If Me.chkFieldQuery2.Checked = True Then
             Me.GroupBox6.Enabled = True
             mDBReportConfigUtil.ReadFields2ComboBox(Me.mGroupIndex, Me.mReportIndex, Me.cmbQueryDataFieldName2, "", "", "", "", "", "")
-            Me.chkFieldQueryRuntimeDefaultChecked2.Checked = True
         Else
             Me.GroupBox6.Enabled = False
             Me.chkFieldQueryRuntimeDefaultChecked2.Checked = False
@@ -920,7 +918,6 @@ Public Class frmConfigQuery
         If Me.chkFieldQuery3.Checked = True Then
             Me.GroupBox5.Enabled = True
             mDBReportConfigUtil.ReadFields2ComboBox(Me.mGroupIndex, Me.mReportIndex, Me.cmbQueryDataFieldName3, "", "", "", "", "", "")
-            Me.chkFieldQueryRuntimeDefaultChecked3.Checked = True
         Else
             Me.GroupBox5.Enabled = False
             Me.chkFieldQueryRuntimeDefaultChecked3.Checked = False
