@@ -3359,21 +3359,21 @@ Public Class DBReportConfigUtil
         intJ = ParseNodeTag(tmpNodeTag, atmpNode, ":")
 
         ' Every tag made by mktvGroup and mktvReportsByGroupName holds the group name in slot 2
-        ' and the report name in slot 3. When that slot does not hold the old name, execution
-        ' breaks into the debugger and the slot is kept as it was. Any other type string only
-        ' rebuilds the tag.
+        ' and the report name in slot 3. When that slot does not hold the old name, the slot is
+        ' kept as it was (with a break only when a debugger is attached). Any other type string
+        ' only rebuilds the tag.
         Select Case tmpTypeString
             Case "GROUP"
                 If atmpNode(2) = tmpOldName Then
                     atmpNode(2) = tmpNewName
                 Else
-                    Debugger.Break()
+                    If Debugger.IsAttached Then Debugger.Break()
                 End If
             Case "REPORT"
                 If atmpNode(3) = tmpOldName Then
                     atmpNode(3) = tmpNewName
                 Else
-                    Debugger.Break()
+                    If Debugger.IsAttached Then Debugger.Break()
                 End If
             Case Else
         End Select
